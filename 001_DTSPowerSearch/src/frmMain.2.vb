@@ -1,0 +1,13 @@
+Imports System.Data.DataTable
+Imports System.Threading
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+
+End Class
