@@ -222,7 +222,7 @@ Friend Class frmExportDtsPackages
 
 
                                 'TRY TO SAVE LOCALLY
-                                pkg.SaveToStorageFile(targetName, "", "", "", True)
+                                pkg.SaveToStorageFile(targetName & ".dts", "", "", "", True)
                         End Select
                     Catch : End Try
                     ' The empty Catch means this is also reached when loading or saving throws.

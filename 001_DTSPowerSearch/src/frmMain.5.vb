@@ -85,6 +85,8 @@ Partial Public Class frmMain
                     Exit Do
                 End If
             Loop
+        Else
+            SaveSearch()
         End If
         DisplayTitle()
     End Sub
@@ -569,7 +571,7 @@ myerror:
         l.SubItems(1).Text = dtsFiles.Count
 
         For Each dtsObjectPackageOnlyPath In dtsFiles
-            filePathArray = Split(dtsObjectPackageOnlyPath, "\")
+            filePathArray = Split(dtsObjectPackageOnlyPath, IO.Path.DirectorySeparatorChar)
             Dim dtsShortPackageFileName As String
             dtsShortPackageFileName = filePathArray(UBound(filePathArray))
             ' Strip a ".DTS" extension in any letter case so the name filter sees "Load" for
@@ -598,11 +600,11 @@ myerror:
                         Application.DoEvents()
                         ' Drop the file name so the folder stands in as the server label, e.g.
                         ' "C:\pkgs\Load.dts" gives "C:\pkgs".
-                        filePathArray = Split(dtsObjectPackageOnlyPath, "\")
+                        filePathArray = Split(dtsObjectPackageOnlyPath, IO.Path.DirectorySeparatorChar)
                         ReDim Preserve filePathArray(UBound(filePathArray) - 1)
 
                         Dim serverAndFolder As String
-                        serverAndFolder = Join(filePathArray, "\")
+                        serverAndFolder = Join(filePathArray, IO.Path.DirectorySeparatorChar)
                         matchCount = SearchDTSPackage(serverAndFolder, searchString, searchType, DTSPackage)
                         nbrMatches = nbrMatches + matchCount
                         ' Column 2 counts packages with at least one match, not the number of

@@ -274,26 +274,13 @@ Partial Public Class frmMain
     On Error Resume Next
 
     Dim svr As SQLDMO.Application = New SQLDMO.ApplicationClass
-    Dim field() As String = New String(3) {}
     Dim servers As SQLDMO.NameList = svr.ListAvailableSQLServers
     Dim i As Integer
-    Dim item As ListViewItem
     Dim addedServers As Integer = 0
     ' The SQL-DMO NameList is one-based, so counting runs from 1 to Count.
     For i = 1 To servers.Count
       If Not ServerInList(servers.Item(i)) Then
-        field(1) = ""
-        field(2) = ""
-        field(3) = ""
-
-        item = Me.lvServers.Items.Add(servers.Item(i))
-        item.SubItems.Add("")
-        item.SubItems.Add("")
-        ' The third subitem holds the login mode; scanned servers default to Windows
-        ' Authentication.
-        item.SubItems.Add("Windows Authentication")
-        item.ImageIndex = 11
-        item.Tag = field
+        AddServerToList(servers.Item(i))
         addedServers += 1
       End If
     Next i
@@ -302,7 +289,27 @@ Partial Public Class frmMain
     modMain.MouseNormal()
   End Sub
 
-  Private Function ServerInList(ByVal serverName As String) As Boolean
+  ''' <summary>
+  ''' Adds a server row as the scan finds it; frmAddListOfServers adds its names the same way.
+  ''' </summary>
+  Friend Sub AddServerToList(ByVal serverName As String)
+    Dim field() As String = New String(3) {}
+    Dim item As ListViewItem
+    field(1) = ""
+    field(2) = ""
+    field(3) = ""
+
+    item = Me.lvServers.Items.Add(serverName)
+    item.SubItems.Add("")
+    item.SubItems.Add("")
+    ' The third subitem holds the login mode; scanned servers default to Windows
+    ' Authentication.
+    item.SubItems.Add("Windows Authentication")
+    item.ImageIndex = 11
+    item.Tag = field
+  End Sub
+
+  Friend Function ServerInList(ByVal serverName As String) As Boolean
     Dim item As ListViewItem
     For Each item In Me.lvServers.Items
       ' Names are compared trimmed and case-insensitively, so a rescan does not add a server that

@@ -705,4 +705,431 @@ namespace DTS
             get;
         }
     }
+
+    /// <summary>
+    /// Represents the base interface that every object of the DTS object model implements.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020002-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface IDTSStdObject
+    {
+    }
+
+    /// <summary>
+    /// Represents a DTS package: its connections, tasks, steps and global variables, loaded from and saved to a storage file or SQL Server.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020105-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Runtime.InteropServices.CoClass(typeof(DTS.Package2Class))]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface Package2 : DTS.IDTSStdObject
+    {
+
+        /// <summary>
+        /// Gets the name of the package.
+        /// </summary>
+        /// <value>String</value>
+        [System.Runtime.InteropServices.DispIdAttribute(9)]
+        string Name
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            [System.Runtime.InteropServices.DispIdAttribute(9)]
+            get;
+        }
+        /// <summary>
+        /// Gets the collection of connections of the package.
+        /// </summary>
+        /// <value>Returns a <see cref="T:DTS.Connections" />.</value>
+        [System.Runtime.InteropServices.DispIdAttribute(1003)]
+        DTS.Connections Connections
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.InteropServices.DispIdAttribute(1003)]
+            get;
+        }
+        /// <summary>
+        /// Gets the collection of properties of the package itself.
+        /// </summary>
+        /// <value>Returns a <see cref="T:DTS.Properties" />.</value>
+        [System.Runtime.InteropServices.DispIdAttribute(7)]
+        DTS.Properties Properties
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.InteropServices.DispIdAttribute(7)]
+            get;
+        }
+        /// <summary>
+        /// Gets the collection of tasks of the package.
+        /// </summary>
+        /// <value>Returns a <see cref="T:DTS.Tasks" />.</value>
+        [System.Runtime.InteropServices.DispIdAttribute(1004)]
+        DTS.Tasks Tasks
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.InteropServices.DispIdAttribute(1004)]
+            get;
+        }
+        /// <summary>
+        /// Gets the collection of global variables of the package.
+        /// </summary>
+        /// <value>Returns a <see cref="T:DTS.GlobalVariables" />.</value>
+        [System.Runtime.InteropServices.DispIdAttribute(1006)]
+        DTS.GlobalVariables GlobalVariables
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.InteropServices.DispIdAttribute(1006)]
+            get;
+        }
+        /// <summary>
+        /// Gets the collection of steps of the package.
+        /// </summary>
+        /// <value>Returns a <see cref="T:DTS.Steps" />.</value>
+        [System.Runtime.InteropServices.DispIdAttribute(1005)]
+        DTS.Steps Steps
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.InteropServices.DispIdAttribute(1005)]
+            get;
+        }
+
+        /// <summary>
+        /// Loads a package from a storage file.
+        /// </summary>
+        /// <param name="UNCFile">[in] The file name.</param>
+        /// <param name="Password">[in] The owner password of the package, if it has one.</param>
+        /// <param name="PackageID">[in] The package ID, or an empty string for any.</param>
+        /// <param name="VersionID">[in] The version ID, or an empty string for any.</param>
+        /// <param name="Name">[in] The package name, or an empty string for any.</param>
+        /// <param name="pVarPersistStgOfHost">[in, out] Storage of the host; not used.</param>
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        [System.Runtime.InteropServices.DispIdAttribute(1026)]
+        void LoadFromStorageFile([System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string UNCFile, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string Password, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string PackageID, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string VersionID, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string Name, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.OutAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object pVarPersistStgOfHost);
+
+        /// <summary>
+        /// Loads a package stored in the msdb database of a SQL Server.
+        /// </summary>
+        /// <param name="ServerName">[in] The server name.</param>
+        /// <param name="ServerUserName">[in] The login, or an empty string with a trusted connection.</param>
+        /// <param name="ServerPassword">[in] The password of the login.</param>
+        /// <param name="Flags">[in] One of the <c>DTSSQLServerStorageFlags</c> values.</param>
+        /// <param name="PackagePassword">[in] The owner password of the package, if it has one.</param>
+        /// <param name="PackageGuid">[in] The package ID, or an empty string to load by name.</param>
+        /// <param name="PackageVersionGuid">[in] The version ID, or an empty string for the latest.</param>
+        /// <param name="PackageName">[in] The package name.</param>
+        /// <param name="pVarPersistStgOfHost">[in, out] Storage of the host; not used.</param>
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        [System.Runtime.InteropServices.DispIdAttribute(1027)]
+        void LoadFromSQLServer([System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string ServerName, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string ServerUserName, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string ServerPassword, [System.Runtime.InteropServices.InAttribute()] DTS.DTSSQLServerStorageFlags Flags, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string PackagePassword, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string PackageGuid, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string PackageVersionGuid, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string PackageName, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.OutAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object pVarPersistStgOfHost);
+
+        /// <summary>
+        /// Saves the package to a storage file.
+        /// </summary>
+        /// <param name="UNCFile">[in] The file name.</param>
+        /// <param name="OwnerPassword">[in] The owner password to give the package.</param>
+        /// <param name="OperatorPassword">[in] The operator password to give the package.</param>
+        /// <param name="pVarPersistStgOfHost">[in, out] Storage of the host; not used.</param>
+        /// <param name="bReusePasswords">[in] True to keep the passwords the package was loaded with.</param>
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        [System.Runtime.InteropServices.DispIdAttribute(1028)]
+        void SaveToStorageFile([System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string UNCFile, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string OwnerPassword, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string OperatorPassword, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.OutAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object pVarPersistStgOfHost, [System.Runtime.InteropServices.InAttribute()] bool bReusePasswords);
+
+        /// <summary>
+        /// Saves the package to the msdb database of a SQL Server.
+        /// </summary>
+        /// <param name="ServerName">[in] The server name.</param>
+        /// <param name="ServerUserName">[in] The login, or an empty string with a trusted connection.</param>
+        /// <param name="ServerPassword">[in] The password of the login.</param>
+        /// <param name="Flags">[in] One of the <c>DTSSQLServerStorageFlags</c> values.</param>
+        /// <param name="PackageOwnerPassword">[in] The owner password to give the package.</param>
+        /// <param name="PackageOperatorPassword">[in] The operator password to give the package.</param>
+        /// <param name="PackageCategoryID">[in] The category ID of the package.</param>
+        /// <param name="pVarPersistStgOfHost">[in, out] Storage of the host; not used.</param>
+        /// <param name="bReusePasswords">[in] True to keep the passwords the package was loaded with.</param>
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        [System.Runtime.InteropServices.DispIdAttribute(1029)]
+        void SaveToSQLServer([System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string ServerName, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string ServerUserName, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string ServerPassword, [System.Runtime.InteropServices.InAttribute()] DTS.DTSSQLServerStorageFlags Flags, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string PackageOwnerPassword, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string PackageOperatorPassword, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string PackageCategoryID, [System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.OutAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object pVarPersistStgOfHost, [System.Runtime.InteropServices.InAttribute()] bool bReusePasswords);
+    }
+
+    /// <summary>
+    /// Contains the connections of a package.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020402-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface Connections : DTS.IDTSStdObject, System.Collections.IEnumerable
+    {
+
+        /// <summary>
+        /// Gets a new enumerator object that enumerates the collection of objects.
+        /// </summary>
+        /// <returns>Returns a type that implements <see cref="T:System.Collections.IEnumerator" />.</returns>
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.CustomMarshaler, MarshalType = "System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler" +
+            ", CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f" +
+            "11d50a3a")]
+        [System.Runtime.InteropServices.TypeLibFunc(((short)(1)))]
+        [System.Runtime.InteropServices.DispIdAttribute(-4)]
+        System.Collections.IEnumerator GetEnumerator();
+    }
+
+    /// <summary>
+    /// Represents a connection of a package to a data source.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020408-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface Connection2 : DTS.IDTSStdObject
+    {
+
+        /// <summary>
+        /// Gets the name of the connection.
+        /// </summary>
+        /// <value>String</value>
+        [System.Runtime.InteropServices.DispIdAttribute(9)]
+        string Name
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            [System.Runtime.InteropServices.DispIdAttribute(9)]
+            get;
+        }
+        /// <summary>
+        /// Gets the collection of properties of the connection.
+        /// </summary>
+        /// <value>Returns a <see cref="T:DTS.Properties" />.</value>
+        [System.Runtime.InteropServices.DispIdAttribute(7)]
+        DTS.Properties Properties
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.InteropServices.DispIdAttribute(7)]
+            get;
+        }
+    }
+
+    /// <summary>
+    /// Represents a step of a package: the unit of its workflow that runs a task.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020303-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface Step : DTS.IDTSStdObject
+    {
+
+        /// <summary>
+        /// Gets the name of the step.
+        /// </summary>
+        /// <value>String</value>
+        [System.Runtime.InteropServices.DispIdAttribute(9)]
+        string Name
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            [System.Runtime.InteropServices.DispIdAttribute(9)]
+            get;
+        }
+        /// <summary>
+        /// Gets the collection of properties of the step.
+        /// </summary>
+        /// <value>Returns a <see cref="T:DTS.Properties" />.</value>
+        [System.Runtime.InteropServices.DispIdAttribute(7)]
+        DTS.Properties Properties
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.InteropServices.DispIdAttribute(7)]
+            get;
+        }
+    }
+
+    /// <summary>
+    /// Contains the global variables of a package.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020802-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface GlobalVariables : DTS.IDTSStdObject, System.Collections.IEnumerable
+    {
+
+        /// <summary>
+        /// Gets a new enumerator object that enumerates the collection of objects.
+        /// </summary>
+        /// <returns>Returns a type that implements <see cref="T:System.Collections.IEnumerator" />.</returns>
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.CustomMarshaler, MarshalType = "System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler" +
+            ", CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f" +
+            "11d50a3a")]
+        [System.Runtime.InteropServices.TypeLibFunc(((short)(1)))]
+        [System.Runtime.InteropServices.DispIdAttribute(-4)]
+        System.Collections.IEnumerator GetEnumerator();
+    }
+
+    /// <summary>
+    /// Represents a global variable of a package.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020803-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface GlobalVariable : DTS.IDTSStdObject
+    {
+
+        /// <summary>
+        /// Gets the name of the global variable.
+        /// </summary>
+        /// <value>String</value>
+        [System.Runtime.InteropServices.DispIdAttribute(9)]
+        string Name
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            [System.Runtime.InteropServices.DispIdAttribute(9)]
+            get;
+        }
+        /// <summary>
+        /// Gets the collection of properties of the global variable.
+        /// </summary>
+        /// <value>Returns a <see cref="T:DTS.Properties" />.</value>
+        [System.Runtime.InteropServices.DispIdAttribute(7)]
+        DTS.Properties Properties
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.InteropServices.DispIdAttribute(7)]
+            get;
+        }
+    }
+
+    /// <summary>
+    /// Contains the properties of an object.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020602-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Reflection.DefaultMember("Item")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface Properties : DTS.IDTSStdObject, System.Collections.IEnumerable
+    {
+
+        /// <summary>
+        /// Gets a reference to an item by the index value.
+        /// </summary>
+        /// <param name="Index">[in] A <see cref="T:System.Object" /> that indicates either the 1-based ordinal position of the item in the collection or a string representing the name of the item.</param>
+        /// <returns>Returns a <see cref="T:DTS.Property" />.</returns>
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+        [System.Runtime.InteropServices.DispIdAttribute(0)]
+        DTS.Property Item([System.Runtime.InteropServices.InAttribute()][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object Index);
+
+        /// <summary>
+        /// Gets a new enumerator object that enumerates the collection of objects.
+        /// </summary>
+        /// <returns>Returns a type that implements <see cref="T:System.Collections.IEnumerator" />.</returns>
+        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.CustomMarshaler, MarshalType = "System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler" +
+            ", CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f" +
+            "11d50a3a")]
+        [System.Runtime.InteropServices.TypeLibFunc(((short)(1)))]
+        [System.Runtime.InteropServices.DispIdAttribute(-4)]
+        System.Collections.IEnumerator GetEnumerator();
+
+        /// <summary>
+        /// Gets the number of objects in the collection.
+        /// </summary>
+        /// <value>Integer</value>
+        [System.Runtime.InteropServices.DispIdAttribute(5)]
+        int Count
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [System.Runtime.InteropServices.DispIdAttribute(5)]
+            get;
+        }
+    }
+
+    /// <summary>
+    /// Represents one property of an object. A plain property lists its own attributes (Value, Name, Type, Get and Set) in
+    /// <see cref="P:DTS.Property.Properties" />; a property that holds nested properties lists those instead.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020603-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface Property : DTS.IDTSStdObject
+    {
+
+        /// <summary>
+        /// Gets the value of the property.
+        /// </summary>
+        /// <value>Object</value>
+        [System.Runtime.InteropServices.DispIdAttribute(0)]
+        object Value
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
+            [System.Runtime.InteropServices.DispIdAttribute(0)]
+            get;
+        }
+        /// <summary>
+        /// Gets the name of the property.
+        /// </summary>
+        /// <value>String</value>
+        [System.Runtime.InteropServices.DispIdAttribute(9)]
+        string Name
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            [System.Runtime.InteropServices.DispIdAttribute(9)]
+            get;
+        }
+        /// <summary>
+        /// Gets the properties of the property: its nested properties, or else its own attributes.
+        /// </summary>
+        /// <value>Returns a <see cref="T:DTS.Properties" />.</value>
+        [System.Runtime.InteropServices.DispIdAttribute(7)]
+        DTS.Properties Properties
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            [System.Runtime.InteropServices.DispIdAttribute(7)]
+            get;
+        }
+    }
+
+    /// <summary>
+    /// Represents the object that carries out the work of a task.
+    /// </summary>
+    [System.Runtime.InteropServices.TypeLibType(((short)(4288)))]
+    [System.Runtime.InteropServices.Guid("10020907-EB1C-11CF-AE6E-00AA004A34D5")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface CustomTask : DTS.IDTSStdObject
+    {
+    }
+
+    /// <summary>
+    /// Specifies the result of the execution of a task.
+    /// </summary>
+    public enum DTSTaskExecResult
+    {
+        /// <summary>The task succeeded.</summary>
+        DTSTaskExecResult_Success = 0,
+        /// <summary>The task failed.</summary>
+        DTSTaskExecResult_Failure = 1,
+        /// <summary>The step of the task is to run again.</summary>
+        DTSTaskExecResult_RetryStep = 2,
+    }
+
+    /// <summary>
+    /// Specifies how a package connects to SQL Server to load or save it.
+    /// </summary>
+    public enum DTSSQLServerStorageFlags
+    {
+        /// <summary>SQL Server authentication with the given login and password.</summary>
+        DTSSQLStgFlag_Default = 0,
+        /// <summary>Windows authentication.</summary>
+        DTSSQLStgFlag_UseTrustedConnection = 256,
+    }
 }

@@ -1,0 +1,23 @@
+''' <summary>
+''' The shell folder picker behind the Browse buttons of the import and export dialogs (the same
+''' declarations frmAddFilePath keeps for itself). These are Windows DLLs: where they are missing
+''' the Browse buttons fail, and a path typed into the text box works as usual.
+''' </summary>
+Module modBrowse
+
+    Public Structure BrowseInfo
+        Public hWndOwner As Integer
+        Public pIDLRoot As Integer
+        Public pszDisplayName As Integer
+        Public lpszTitle As Integer
+        Public ulFlags As Integer
+        Public lpfnCallback As Integer
+        Public lParam As Integer
+        Public iImage As Integer
+    End Structure
+    Public Declare Function lstrcat Lib "kernel32" Alias "lstrcatA" (ByVal lpString1 As String, ByVal lpString2 As String) As Int32
+    Public Declare Function SHBrowseForFolder Lib "shell32" (ByRef lpbi As BrowseInfo) As Int32
+    Public Declare Function SHGetPathFromIDList Lib "shell32" (ByVal pidList As Int32, ByVal lpBuffer As String) As Int32
+    Public Declare Sub CoTaskMemFree Lib "ole32.dll" (ByVal hMem As Int32)
+
+End Module
