@@ -36,6 +36,10 @@ Public Module Ui
                              failure = ex
                          Finally
                              answers.Clear()
+                             ' Forms the program leaves undisposed are finalized now, while GDI+ still runs:
+                             ' at exit Mono's finalizers may find it gone and end the process with an error.
+                             GC.Collect()
+                             GC.WaitForPendingFinalizers()
                              done.Set()
                          End Try
                      End Sub)
