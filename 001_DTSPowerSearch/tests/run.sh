@@ -9,10 +9,13 @@ dotnet build "$root/stubs/SqlServer/SqlServer.csproj" -nologo -v q -clp:ErrorsOn
 work=$(mktemp -d)
 export HOME=$work/home MONO_IOMAP=all DTS_SERVERS=$work/servers SQL_LOGIN=sa SQL_PASSWORD=DtsTest1
 mkdir -p "$HOME" "$DTS_SERVERS/localhost"
-mono "$root/stubs/SqlServer/bin/Debug/net48/SqlServer.exe" localhost "$SQL_LOGIN" "$SQL_PASSWORD" > "$work/server.log" 2>&1 &
-server=$!
+server=
 trap 'kill $server 2>/dev/null; rm -rf "$work"' EXIT
-for i in $(seq 50); do grep -q listening "$work/server.log" && break; sleep 0.2; done
+if [ -z "${NO_SQLSERVER:-}" ]; then
+  mono "$root/stubs/SqlServer/bin/Debug/net48/SqlServer.exe" localhost "$SQL_LOGIN" "$SQL_PASSWORD" > "$work/server.log" 2>&1 &
+  server=$!
+  for i in $(seq 50); do grep -q listening "$work/server.log" && break; sleep 0.2; done
+fi
 cp -r "$root/001_DTSPowerSearch/tests/bin/Debug/net48" "$work/bin"
 cd "$work/bin"
 xvfb-run -a mono xunit.console.exe DTSPowerSearch.Tests.dll -noappdomain -noshadow -parallel none "$@"
