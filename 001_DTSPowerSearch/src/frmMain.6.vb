@@ -39,10 +39,10 @@ Partial Public Class frmMain
 
         totalMatches = 0
 
-        ' Only a ".dts" extension is stripped before the include-list check, e.g.
-        ' "C:\pkgs\Load.dts" is checked as "C:\pkgs\Load". Any other name is checked whole.
+        ' A ".dts" file is checked by its name alone, as in a folder search, e.g.
+        ' "C:\pkgs\Load.dts" is checked as "Load". Any other name is checked whole.
         If fileName.ToUpper Like "*.DTS" Then
-            tempPackageName = Microsoft.VisualBasic.Left(fileName, fileName.Length - 4)
+            tempPackageName = Path.GetFileNameWithoutExtension(fileName)
         Else
             tempPackageName = fileName
         End If
@@ -257,6 +257,7 @@ ExitWithoutDoEvents:
             If SearchMatch(PropertyContents, searchString, searchType) Then
 
                 numMatches = numMatches + 1
+                totalMatches = totalMatches + 1
 
                 ' Column order is server, package, object type, object name, property, value.
                 ' AddToSearchResults and PopulateNodes read the columns back by these indexes.
@@ -303,7 +304,7 @@ ExitWithoutDoEvents:
                                                                        prp.Properties, _
                                                                        SmallIcon)
 
-                            If totalMatches + numMatches >= MaxSearchResults Then
+                            If maxSearchResultsReached Then
                                 GoTo ExitWithoutDoEvents
                             End If
                         End If
@@ -317,12 +318,11 @@ NextProperty:
 
 ExitWithoutDoEvents:
 
-        ' Runs on every exit, including Stop and returns from nested calls.
-        totalMatches = CInt(totalMatches + numMatches)
+        ' Each row was counted into totalMatches as it was added, so a nested match counts once.
 
         ' Once the limit is hit, the flag stops the package loops in SearchDTSPackage. The message
         ' box blocks until it is dismissed.
-        If totalMatches >= MaxSearchResults Then
+        If totalMatches >= MaxSearchResults And Not maxSearchResultsReached Then
             maxSearchResultsReached = True
             MsgBox("Maximum search results of " & CStr(MaxSearchResults) & " reached.", MsgBoxStyle.Information, "Maximum Search Results Reached")
         End If
