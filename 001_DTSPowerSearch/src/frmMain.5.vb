@@ -46,6 +46,8 @@ Partial Public Class frmMain
         ' mainForm is set before ShowDialog so the dialog can reach this form.
         fs.mainForm = Me
         fs.ShowDialog()
+        ' Activated, which would show the opened name, does not fire under Mono without a window manager.
+        DisplayTitle()
     End Sub
 
     Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
@@ -70,6 +72,8 @@ Partial Public Class frmMain
                 If SearchNameExists(searchName) Then
                     Select Case MsgBox(searchName & " already exists.  Do you want to replace it?", MsgBoxStyle.YesNoCancel, "Overwrite Search?")
                         Case MsgBoxResult.Cancel
+                            ' Dropping the refused name keeps a later Save from replacing it unasked.
+                            searchName = ""
                             Exit Sub
                         ' No falls through to propose the next free name and ask again.
                         Case MsgBoxResult.No
@@ -148,6 +152,7 @@ Partial Public Class frmMain
             If SearchNameExists(searchName) Then
                 Select Case MsgBox(searchName & " already exists.  Do you want to replace it?", MsgBoxStyle.YesNoCancel, "Overwrite Search?")
                     Case MsgBoxResult.Cancel
+                        searchName = ""
                         Exit Sub
                     Case MsgBoxResult.No
                     Case MsgBoxResult.Yes

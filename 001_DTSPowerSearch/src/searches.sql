@@ -3,10 +3,10 @@
 -- Values are stored as SaveSearch writes them: the dates as the text of Now(), the counts and the
 -- option column as the text shown in the source list, checked as True/False (1/0).
 
--- One row per saved search.
+-- One row per saved search. Names compare without regard to case, as Jet compares text.
 create table search (
     SearchID integer primary key autoincrement,
-    SearchName varchar(255) not null,
+    SearchName varchar(255) not null collate nocase,
     SearchText varchar(255),
     SearchType varchar(50),
     DateCreated varchar(50),
