@@ -10,9 +10,10 @@ Public Class StartTests
                    Dim title As String = Nothing, counts As Integer() = Nothing
                    Dim timer As New Timer With {.Interval = 100}
                    AddHandler timer.Tick, Sub()
-                                              ' Looked at once its Load, with the two dialogs in it, is over.
+                                              ' Looked at once its Load, with the two dialogs in it, is over: the title is
+                                              ' set last.
                                               Dim opened = Application.OpenForms.OfType(Of frmMain)().FirstOrDefault()
-                                              If Ui.Seen.Count < 2 OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal) Then Return
+                                              If opened Is Nothing OrElse Not opened.Text.EndsWith("***") Then Return
                                               timer.Stop()
                                               title = opened.Text
                                               counts = {opened.lvServers.Columns.Count, opened.lvResults.Columns.Count, opened.MainMenu1.MenuItems.Count, opened.ImageList1.Images.Count}

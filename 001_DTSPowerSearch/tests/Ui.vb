@@ -36,10 +36,13 @@ Public Module Ui
                              failure = ex
                          Finally
                              answers.Clear()
-                             ' Forms the program leaves undisposed are finalized now, while GDI+ still runs:
-                             ' at exit Mono's finalizers may find it gone and end the process with an error.
-                             GC.Collect()
-                             GC.WaitForPendingFinalizers()
+                             ' The program leaves its dialogs undisposed: they go here, on this thread, and not
+                             ' to Mono's finalizers at exit, which may find GDI+ gone and end with an error.
+                             For Each f In handled.Concat(Application.OpenForms.Cast(Of Form)).ToList()
+                                 f.Dispose()
+                             Next
+                             handled.Clear()
+                             Application.DoEvents()
                              done.Set()
                          End Try
                      End Sub)
