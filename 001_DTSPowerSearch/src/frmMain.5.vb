@@ -372,6 +372,7 @@ myerror:
     Private Sub Options()
         Dim frmOptions As New frmOptions
         frmOptions.ShowDialog()
+        frmOptions.Dispose()
         ' Reload after the dialog because the options may have changed.
         MaxSearchResults = CInt(modSettings.MaxSearchResults)
     End Sub
@@ -383,6 +384,7 @@ myerror:
     Private Sub mnuUnlockProgram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnlockProgram.Click
         Dim f As New frmUnlock
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click

@@ -111,6 +111,7 @@ Partial Public Class frmMain
         frmFilePath.isEdit = True
         frmFilePath.listItem = item
         frmFilePath.ShowDialog()
+        frmFilePath.Dispose()
 
       ' A single .dts file has no edit dialog, so double-clicking it does nothing.
       Case "D"
@@ -121,6 +122,7 @@ Partial Public Class frmMain
         frmServer.isEdit = True
         frmServer.listItem = item
         frmServer.ShowDialog()
+        frmServer.Dispose()
 
     End Select
 
@@ -137,6 +139,7 @@ Partial Public Class frmMain
     Dim frmServer As New frmAddServer
     frmServer.mainForm = Me
     frmServer.ShowDialog()
+    frmServer.Dispose()
 
   End Sub
 
@@ -162,6 +165,7 @@ Partial Public Class frmMain
     Dim frmFilePath As New frmAddFilePath
     frmFilePath.mainForm = Me
     frmFilePath.ShowDialog()
+    frmFilePath.Dispose()
 
   End Sub
 
@@ -175,8 +179,8 @@ Partial Public Class frmMain
     Dim item As ListViewItem
 
     With OpenFileDialog1
-      .ShowDialog()
-      ' An empty FileName is taken to mean the dialog was cancelled, so nothing is added.
+      ' A cancelled dialog keeps the name picked before: it is cleared, so nothing is added.
+      If .ShowDialog() <> DialogResult.OK Then .FileName = ""
       If .FileName = "" Then
         Exit Sub
       Else
@@ -456,7 +460,7 @@ Partial Public Class frmMain
       Status("Loading...")
       Me.lvServers.Items.Clear()
       servers = modSettings.Servers
-      If servers = "" Then Exit Sub
+      If servers = "" Then Status("Ready") : Exit Sub
 
       serversBlock = Split(servers, vbCrLf)
       'Add as many items as necessary for those servers that we currently know about
@@ -494,9 +498,9 @@ Partial Public Class frmMain
 
   End Sub
 
-  Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-    ' Activated fires every time the form regains focus; firstTime makes loading the saved list
-    ' and scanning for servers happen only on the first activation.
+  Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
+    ' Activated fires every time the form regains focus (never under X without a window manager,
+    ' hence Shown too); firstTime makes loading the saved list and scanning for servers happen once.
     If firstTime = True Then
       modMain.MouseBusy()
       firstTime = False
@@ -698,8 +702,9 @@ Partial Public Class frmMain
   Private Sub ExportSearchResults()
     Try
       Dim frmExp As New frmExport()
-      frmExp.SearchResults = Me.SearchResults
+      frmExp.SearchResults = If(Me.SearchResults, New ArrayList)
       frmExp.ShowDialog()
+      frmExp.Dispose()
 
     Catch ex As Exception
       modMain.HandleException(ex)

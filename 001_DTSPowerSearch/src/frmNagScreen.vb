@@ -26,6 +26,7 @@ Friend Class frmNagScreen
     Private Sub btnUnlock_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnUnlock.Click
         Dim f As New frmUnlock
         f.ShowDialog()
+        f.Dispose()
         ' frmUnlock clears IsTrialVersion only when a valid code was entered.
         If Not IsTrialVersion Then Me.Close()
     End Sub
