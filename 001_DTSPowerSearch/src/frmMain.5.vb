@@ -377,6 +377,7 @@ myerror:
     Private Sub Options()
         Dim frmOptions As New frmOptions
         frmOptions.ShowDialog()
+        frmOptions.Dispose()
         ' Reload after the dialog because the options may have changed.
         MaxSearchResults = CInt(modSettings.MaxSearchResults)
     End Sub
@@ -388,6 +389,7 @@ myerror:
     Private Sub mnuUnlockProgram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnlockProgram.Click
         Dim f As New frmUnlock
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
