@@ -46,6 +46,7 @@ Partial Public Class frmMain
         ' mainForm is set before ShowDialog so the dialog can reach this form.
         fs.mainForm = Me
         fs.ShowDialog()
+        fs.Dispose()
         ' Activated, which would show the opened name, does not fire under Mono without a window manager.
         DisplayTitle()
     End Sub

@@ -214,6 +214,7 @@ Partial Public Class frmMain
     Dim frmDts As New frmExportDtsPackages()
     frmDts.mainForm = Me
     frmDts.ShowDialog()
+    frmDts.Dispose()
 
   End Sub
 
@@ -630,6 +631,7 @@ Partial Public Class frmMain
     Dim frmImport As New frmImportDtsPackages
     frmImport.mainForm = Me
     frmImport.ShowDialog()
+    frmImport.Dispose()
   End Sub
 
   Private Sub mnuImportDtsPackages2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportDtsPackages2.Click

@@ -12,15 +12,8 @@ Public Module Session
         Dim main As New frmMain
         main.Show()
         Application.DoEvents()
-        Focus(main)
         Return main
     End Function
-
-    ''' <summary>Activates the form as a window manager does when it gives it the focus: under Xvfb
-    ''' there is none, and Mono raises Activated only on the focus.</summary>
-    Public Sub Focus(form As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {EventArgs.Empty})
-    End Sub
 
     ''' <summary>A source row as Add File Path or Add .dts File leaves it.</summary>
     Public Function AddSource(main As frmMain, path As String, kind As String) As ListViewItem

@@ -10,7 +10,7 @@ work=$(mktemp -d)
 export HOME=$work/home MONO_IOMAP=all DTS_SERVERS=$work/servers SQL_LOGIN=sa SQL_PASSWORD=DtsTest1
 mkdir -p "$HOME" "$DTS_SERVERS/localhost"
 server=
-trap 'kill $server 2>/dev/null; rm -rf "$work"' EXIT
+trap 'if [ -n "$server" ]; then kill $server; fi; rm -rf "$work"' EXIT
 if [ -z "${NO_SQLSERVER:-}" ]; then
   mono "$root/stubs/SqlServer/bin/Debug/net48/SqlServer.exe" localhost "$SQL_LOGIN" "$SQL_PASSWORD" > "$work/server.log" 2>&1 &
   server=$!
