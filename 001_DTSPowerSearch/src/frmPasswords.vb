@@ -20,7 +20,7 @@ Friend Class frmPasswords
     End Sub
 
     Private Sub btnOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnOk.Click
-        modSettings.Passwords = Join(txtPasswords.Lines, vbCrLf)
+        modSettings.Passwords = String.Join(vbCrLf, txtPasswords.Lines)
         modSettings.PasswordOption = CStr(IIf(optSkipPackage.Checked, "Skip package", "Prompt for password"))
         ' The list in use is renewed as frmMain_Load builds it: one password per line.
         modMain.PackagePasswords = Split(modSettings.Passwords, vbCrLf)

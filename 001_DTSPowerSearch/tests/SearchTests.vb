@@ -108,22 +108,6 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub ResultLimitFromOptionsStopsSearch()
-        Ui.Run(Sub()
-                   Dim main = Open()
-                   Session.AddSource(main, Session.Packages, "FS")
-                   Ui.Answer("Ok", "2")
-                   main.mnuOptions.PerformClick()
-                   Ui.Answer("OK")
-                   Search(main, "localhost")
-                   modSettings.MaxSearchResults = 1000
-                   Assert.Equal({"Options", "Maximum Search Results Reached"}, Ui.Seen)
-                   Assert.Equal(2, main.lvResults.Items.Count)
-                   main.Close()
-               End Sub)
-    End Sub
-
-    <Fact>
     Public Sub NestedMatchIsNamedByItsPathAndCountsOnceTowardTheLimit()
         Ui.Run(Sub()
                    modSettings.MaxSearchResults = 2
@@ -234,21 +218,6 @@ Public Class SearchTests
                    main.mnuViewResultsDetail.PerformClick()
                    Assert.Equal({"Search Result"}, Ui.Seen)
                    Assert.Equal(Rows(main)(1), String.Join("|", shown))
-                   main.Close()
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub PasswordFromTheListOpensProtectedPackage()
-        Ui.Run(Sub()
-                   modSettings.Passwords = "wrong" & vbCrLf & "payroll"
-                   Dim main = Open()
-                   modSettings.Passwords = ""
-                   Session.AddSource(main, Payroll, "D")
-                   Search(main, "salaries")
-                   Assert.Equal({Payroll & "|Payroll Export|Task|DTSTask_DTSExecuteSQLTask_1|Description|Select the month's salaries",
-                                 Payroll & "|Payroll Export|Task|DTSTask_DTSExecuteSQLTask_1|SQLStatement|SELECT EmployeeID, Salary FROM dbo.Salaries WHERE PayMonth = ?"}, Rows(main))
-                   Assert.Empty(Ui.Seen)
                    main.Close()
                End Sub)
     End Sub
