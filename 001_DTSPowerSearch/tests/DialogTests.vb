@@ -16,11 +16,11 @@ Public Class DialogTests
                              End Sub)
                    main.mnuOptions.PerformClick()
                    Dim cancelled = modSettings.CaseSensitive & "|" & modSettings.MaxSearchResults
-                   Ui.Answer(Sub(f) Later(f, Sub()
-                                                 CType(f, frmOptions).chkCaseSensitive.Checked = True
-                                                 Fill(f, "0")
-                                                 Fill(f, "2")
-                                             End Sub))
+                   Ui.Answer(Sub(f)
+                                 CType(f, frmOptions).chkCaseSensitive.Checked = True
+                                 Fill(f, "0")
+                                 Fill(f, "2")
+                             End Sub)
                    Ui.Answer("OK")
                    main.mnuOptions.PerformClick()
                    Dim counts As New List(Of Integer)
@@ -120,16 +120,16 @@ Public Class DialogTests
                    Assert.False(modKeyGenerator.CheckKey(wrongKey))
                    Dim attempts = modSettings.NbrRegistrationAttempts
                    Dim main = Session.OpenMain()
-                   Ui.Answer(Sub(f) Later(f, Sub()
-                                                 Dim d = CType(f, frmUnlock)
-                                                 Dim boxes = {d.txtName, d.txtName, d.txtOrganizationName, d.txtEmail, d.txtCode}
-                                                 Dim values = {" ", "Ann", "Acme", "ann@example.com", wrongKey}
-                                                 For i = 0 To 4
-                                                     boxes(i).Text = values(i)
-                                                     Ui.Click(f, "Ok")
-                                                 Next
-                                                 Ui.Click(f, "Cancel")
-                                             End Sub))
+                   Ui.Answer(Sub(f)
+                                 Dim d = CType(f, frmUnlock)
+                                 Dim boxes = {d.txtName, d.txtName, d.txtOrganizationName, d.txtEmail, d.txtCode}
+                                 Dim values = {" ", "Ann", "Acme", "ann@example.com", wrongKey}
+                                 For i = 0 To 4
+                                     boxes(i).Text = values(i)
+                                     Ui.Click(f, "Ok")
+                                 Next
+                                 Ui.Click(f, "Cancel")
+                             End Sub)
                    For i = 1 To 5
                        Ui.Answer("OK")
                    Next
@@ -153,11 +153,11 @@ Public Class DialogTests
                    Dim main = Session.OpenMain()
                    Session.AddSource(main, folder, "F")
                    Dim export = Sub(kind As String, name As String)
-                                    Ui.Answer(Sub(f) Later(f, Sub()
-                                                                  CType(f, frmExport).cboExportFormat.Text = kind
-                                                                  Fill(f, Path.Combine(folder, name), "Export")
-                                                                  Ui.Click(f, "Close")
-                                                              End Sub))
+                                    Ui.Answer(Sub(f)
+                                                  CType(f, frmExport).cboExportFormat.Text = kind
+                                                  Fill(f, Path.Combine(folder, name), "Export")
+                                                  Ui.Click(f, "Close")
+                                              End Sub)
                                     Ui.Answer("OK")
                                     main.mnuExportSearchResults.PerformClick()
                                 End Sub

@@ -164,11 +164,10 @@ Public Class SavedSearchTests
                    Dim main = Searched()
                    Dim before = State(main) & main.Text
                    Ui.Answer("Cancel")
-                   ' Posted: a message box opened within an answer would wait for the answers' timer.
-                   Ui.Answer(Sub(f) f.BeginInvoke(New Action(Sub()
-                                                                 Ui.Click(f, "Open")
-                                                                 Ui.Click(f, "Cancel")
-                                                             End Sub)))
+                   Ui.Answer(Sub(f)
+                                 Ui.Click(f, "Open")
+                                 Ui.Click(f, "Cancel")
+                             End Sub)
                    Ui.Answer("OK")
                    main.mnuOpen.PerformClick()
                    main.mnuOpen.PerformClick()

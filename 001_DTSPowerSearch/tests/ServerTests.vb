@@ -91,11 +91,8 @@ Public Class ServerTests
                       d.txtPath.Text = folder
                       d.chkImportSubfolders.Checked = subfolders
                       If chooseServer Then d.cboServers.SelectedIndex = 0
-                      ' Clicked once this answer is over, so that the dialog's message boxes get theirs.
-                      d.BeginInvoke(Sub()
-                                        d.btnImport.PerformClick()
-                                        d.btnClose.PerformClick()
-                                    End Sub)
+                      d.btnImport.PerformClick()
+                      d.btnClose.PerformClick()
                   End Sub)
     End Sub
 

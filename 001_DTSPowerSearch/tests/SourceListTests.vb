@@ -9,11 +9,11 @@ Public Class SourceListTests
         Ui.Run(Sub()
                    Dim main = Session.OpenMain()
                    Dim dialog As Form = Nothing
-                   Ui.Answer(Sub(f) Later(f, Sub()
-                                                 dialog = f
-                                                 Ui.Click(f, "Ok")
-                                                 Fill(f, " alpha ")
-                                             End Sub))
+                   Ui.Answer(Sub(f)
+                                 dialog = f
+                                 Ui.Click(f, "Ok")
+                                 Fill(f, " alpha ")
+                             End Sub)
                    Ui.Answer("OK")
                    main.mnuAddServer.PerformClick()
                    Ui.Answer(SqlServer("beta", "sa", "pw"))
@@ -43,11 +43,11 @@ Public Class SourceListTests
     Public Sub AddFilePathRefusesAnEmptyPath()
         Ui.Run(Sub()
                    Dim main = Session.OpenMain()
-                   Ui.Answer(Sub(f) Later(f, Sub()
-                                                 Ui.Click(f, "Ok")
-                                                 CType(f, frmAddFilePath).Check1.Checked = True
-                                                 Fill(f, Session.Packages)
-                                             End Sub))
+                   Ui.Answer(Sub(f)
+                                 Ui.Click(f, "Ok")
+                                 CType(f, frmAddFilePath).Check1.Checked = True
+                                 Fill(f, Session.Packages)
+                             End Sub)
                    Ui.Answer("OK")
                    main.mnuAddFilePath.PerformClick()
                    Assert.Equal({"Add File Path", "No File Path Entered"}, Ui.Seen.Skip(1))
@@ -203,12 +203,6 @@ Public Class SourceListTests
                End Sub
     End Function
 
-    ''' <summary>Types the text into the dialog's first text box and clicks the button.</summary>
-    Friend Shared Sub Fill(f As Form, text As String, Optional button As String = "Ok")
-        Ui.Find(Of TextBox)(f)(0).Text = text
-        Ui.Click(f, button)
-    End Sub
-
     Private Shared Sub ClickHeader(list As ListView, column As Integer)
         Raise(list, "OnColumnClick", New ColumnClickEventArgs(column))
     End Sub
@@ -216,11 +210,6 @@ Public Class SourceListTests
     ''' <summary>Calls a control's protected On... method, as a click on it would.</summary>
     Friend Shared Sub Raise(target As Control, method As String, args As EventArgs)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args})
-    End Sub
-
-    ''' <summary>Runs the clicks once the answer is over, so that the dialogs they open meet the next answers.</summary>
-    Friend Shared Sub Later(f As Form, clicks As Action)
-        f.BeginInvoke(clicks)
     End Sub
 
 End Class

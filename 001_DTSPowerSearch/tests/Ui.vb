@@ -69,9 +69,14 @@ Public Module Ui
     ''' clicks the button with that caption.</summary>
     Public Sub Answer(button As String, Optional text As String = Nothing)
         Answer(Sub(f)
-                   If text IsNot Nothing Then Find(Of TextBox)(f).First().Text = text
-                   Click(f, button)
+                   If text Is Nothing Then Click(f, button) Else Fill(f, text, button)
                End Sub)
+    End Sub
+
+    ''' <summary>Types the text into the dialog's first text box and clicks the button.</summary>
+    Public Sub Fill(f As Form, text As String, Optional button As String = "Ok")
+        Find(Of TextBox)(f).First().Text = text
+        Click(f, button)
     End Sub
 
     Public Sub Click(f As Control, caption As String)
@@ -100,7 +105,10 @@ Public Module Ui
             dialog.DialogResult = DialogResult.Cancel
         Else
             Seen.Add(dialog.Text)
-            answers.Dequeue()(dialog)
+            ' Posted, not run here: Mono runs no timer tick inside a tick, so a dialog the answer opens
+            ' would wait for its own answer for ever.
+            Dim answer = answers.Dequeue()
+            dialog.BeginInvoke(New Action(Sub() answer(dialog)))
         End If
         idleTicks = 0
         handled.Add(dialog)
