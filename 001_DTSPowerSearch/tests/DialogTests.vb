@@ -26,8 +26,7 @@ Public Class DialogTests
                    Dim counts As New List(Of Integer)
                    Ui.Answer("OK")
                    For Each term In {"NIGHTLY", "Orders"}
-                       main.cboSearchText.Text = term
-                       main.btnSearch.PerformClick()
+                       Session.Search(main, term)
                        counts.Add(main.lvResults.Items.Count)
                    Next
                    Dim saved = modSettings.CaseSensitive & "|" & modSettings.MaxSearchResults
@@ -55,8 +54,7 @@ Public Class DialogTests
                                      Fill(f, "secret" & vbCrLf & "payroll", button)
                                  End Sub)
                        Raise(main.llPasswords, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(main.llPasswords.Links(0)))
-                       main.cboSearchText.Text = "Salary"
-                       main.btnSearch.PerformClick()
+                       Session.Search(main, "Salary")
                        found.Add(main.lvResults.Items.Count)
                    Next
                    Dim saved = {modSettings.Passwords, modSettings.PasswordOption}
@@ -162,8 +160,7 @@ Public Class DialogTests
                                     main.mnuExportSearchResults.PerformClick()
                                 End Sub
                    export("CSV", "none")
-                   main.cboSearchText.Text = "hi"
-                   main.btnSearch.PerformClick()
+                   Session.Search(main, "hi")
                    export("CSV", "out")
                    export("XML", "out")
                    Dim rows = main.SearchResults.Count

@@ -15,8 +15,7 @@ Public Class ReportTests
         Ui.Run(Sub()
                    Dim main = Session.OpenMain()
                    Session.AddSource(main, Session.Packages, "F")
-                   main.cboSearchText.Text = "Sales"
-                   main.btnSearch.PerformClick()
+                   Session.Search(main, "Sales")
                    Dim rows = main.lvResults.Items.Count
                    Assert.True(rows > 2)
 

@@ -12,13 +12,6 @@ Public Class SearchTests
         Return main
     End Function
 
-    ''' <summary>Types the text, picks the search type and clicks Search.</summary>
-    Private Shared Sub Search(main As frmMain, text As String, Optional type As String = "Plain text")
-        main.cboSearchText.Text = text
-        main.cboSearchType.Text = type
-        main.btnSearch.PerformClick()
-    End Sub
-
     ''' <summary>The result rows as "server|package|object type|object name|property|value".</summary>
     Private Shared Function Rows(main As frmMain) As String()
         Return main.lvResults.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))).ToArray()

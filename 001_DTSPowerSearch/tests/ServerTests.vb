@@ -50,11 +50,6 @@ Public Class ServerTests
         Return row
     End Function
 
-    Private Shared Sub Search(main As frmMain, text As String)
-        main.cboSearchText.Text = text
-        main.btnSearch.PerformClick()
-    End Sub
-
     Private Shared Function Results(main As frmMain) As List(Of ListViewItem)
         Return main.lvResults.Items.Cast(Of ListViewItem).ToList()
     End Function

@@ -26,6 +26,13 @@ Public Module Session
         Return item
     End Function
 
+    ''' <summary>Types the text, picks the search type and clicks Search.</summary>
+    Public Sub Search(main As frmMain, text As String, Optional type As String = "Plain text")
+        main.cboSearchText.Text = text
+        main.cboSearchType.Text = type
+        main.btnSearch.PerformClick()
+    End Sub
+
     ''' <summary>The folder of sample packages copied beside the tests.</summary>
     Public ReadOnly Property Packages As String
         Get

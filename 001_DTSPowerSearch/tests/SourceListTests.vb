@@ -156,8 +156,7 @@ Public Class SourceListTests
                    ClickHeader(main.lvServers, 0)
                    Assert.Equal("gamma/AliceBlue,beta/White,Alpha/AliceBlue", order())
                    Session.AddSource(main, Session.Packages, "FS")
-                   main.cboSearchText.Text = "Orders"
-                   main.btnSearch.PerformClick()
+                   Session.Search(main, "Orders")
                    ClickHeader(main.lvResults, 4)
                    Dim names = main.lvResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text).ToList()
                    Assert.True(names.Count > 2)
