@@ -80,12 +80,13 @@ Public Class ServerTests
 
     ''' <summary>Runs Import DTS Packages from the folder into the first server; further answers
     ''' (for the dialog's message boxes) are queued by the caller after this.</summary>
-    Private Sub QueueImport(folder As String, subfolders As Boolean, Optional chooseServer As Boolean = True)
+    Private Sub QueueImport(folder As String, subfolders As Boolean, Optional chooseServer As Boolean = True, Optional pw As String = Nothing)
         Ui.Answer(Sub(f)
                       Dim d = CType(f, frmImportDtsPackages)
                       d.txtPath.Text = folder
                       d.chkImportSubfolders.Checked = subfolders
                       If chooseServer Then d.cboServers.SelectedIndex = 0
+                      If pw IsNot Nothing Then d.txtPassword.Text = pw
                       d.btnImport.PerformClick()
                       d.btnClose.PerformClick()
                   End Sub)
@@ -240,6 +241,23 @@ Public Class ServerTests
                    Dim main = Session.OpenMain()
                    AddServer(main, Password)
                    QueueImport(Temp, False)
+                   main.mnuImportDtsPackages.PerformClick()
+                   Assert.Equal({"Nightly Sales Load.dts"}, StoreFiles())
+                   main.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImportPutsPackagesOnTheServerOnlyWithTheRightPassword()
+        Ui.Run(Sub()
+                   Fill()
+                   CopySamples(Temp, {"Nightly Sales Load.dts"})
+                   Dim main = Session.OpenMain()
+                   AddServer(main, "wrong")
+                   QueueImport(Temp, False)
+                   main.mnuImportDtsPackages.PerformClick()
+                   Assert.Empty(StoreFiles())
+                   QueueImport(Temp, False, pw:=Password)
                    main.mnuImportDtsPackages.PerformClick()
                    Assert.Equal({"Nightly Sales Load.dts"}, StoreFiles())
                    main.Close()

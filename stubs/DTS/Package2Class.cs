@@ -2,9 +2,11 @@
 // DTS.Package2 (New DTS.Package2 creates one through the CoClass attribute). It loads and saves
 // packages in the text format of PackageFile.cs; "SQL Server" storage is the package folder
 // <folder of servers>/<server name>/, the folder of servers named by the environment variable
-// DTS_SERVERS, which the SQL Server stand-in lists from.
+// DTS_SERVERS, which the SQL Server stand-in lists from. Without the trusted-connection flag, a load
+// or save first logs in to the named server with the given login, and fails as the server refuses it.
 using System;
 using System.Collections.Generic;
+using System.Data.SqlClient;
 using System.IO;
 using System.Runtime.InteropServices;
 
@@ -47,6 +49,7 @@ namespace DTS
         /// <summary>Loads the package of that id (and version), or else of that name, from the server's folder.</summary>
         public void LoadFromSQLServer(string ServerName, string ServerUserName, string ServerPassword, DTSSQLServerStorageFlags Flags, string PackagePassword, string PackageGuid, string PackageVersionGuid, string PackageName, ref object pVarPersistStgOfHost)
         {
+            LogIn(ServerName, ServerUserName, ServerPassword, Flags);
             foreach (string path in PackagePaths(ServerName))
             {
                 var file = PackageFile.Read(path);
@@ -67,6 +70,7 @@ namespace DTS
         /// <summary>Writes "name.dts" into the server's folder, in place of the file that held a package of this name.</summary>
         public void SaveToSQLServer(string ServerName, string ServerUserName, string ServerPassword, DTSSQLServerStorageFlags Flags, string PackageOwnerPassword, string PackageOperatorPassword, string PackageCategoryID, ref object pVarPersistStgOfHost, bool bReusePasswords)
         {
+            LogIn(ServerName, ServerUserName, ServerPassword, Flags);
             string[] old = PackagePaths(ServerName);
             string target = Path.Combine(ServerFolder(ServerName), Name + ".dts");
             Save(target, bReusePasswords ? ownerPassword : PackageOwnerPassword);
@@ -151,6 +155,14 @@ namespace DTS
             Guid x, y;
             if (Guid.TryParse(a, out x) && Guid.TryParse(b, out y)) return x == y;
             return string.Equals(a, b, StringComparison.OrdinalIgnoreCase);
+        }
+
+        /// <summary>The trusted connection stands for the Windows login, which can't be checked here.</summary>
+        private static void LogIn(string serverName, string userName, string password, DTSSQLServerStorageFlags flags)
+        {
+            if (flags == DTSSQLServerStorageFlags.DTSSQLStgFlag_UseTrustedConnection) return;
+            var login = new SqlConnectionStringBuilder { DataSource = serverName, InitialCatalog = "msdb", UserID = userName, Password = password };
+            using (var connection = new SqlConnection(login.ConnectionString)) connection.Open();
         }
 
         private static string ServerFolder(string serverName)
