@@ -108,7 +108,7 @@ Public Class frmExport
 
 			If (chkOpenFile.Checked) Then
 				' Opens the file with whatever program is associated with its extension.
-				System.Diagnostics.Process.Start(fn)
+				ShowUrl(fn)
 			End If
 
 		Catch ex As Exception

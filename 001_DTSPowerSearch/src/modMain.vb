@@ -97,7 +97,12 @@ ErrHandler:
     End Sub
 
     Public Sub ShowUrl(ByVal url As String)
-        System.Diagnostics.Process.Start(url)
+        ' Mono hands no document or address to the desktop itself: xdg-open does, given a native path.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """" & url.Replace("\", IO.Path.DirectorySeparatorChar) & """")
+        Else
+            System.Diagnostics.Process.Start(url)
+        End If
     End Sub
 
     Public Function TestRegularExpression(ByRef searchString As String) As Boolean

@@ -1,12 +1,8 @@
 Public Class ReportTests
 
-    ''' <summary>Runs a report from its menu item and returns SearchReport.htm. No web browser is to
-    ''' be had here, so showing the written report may fail; the file is what is checked.</summary>
+    ''' <summary>Runs a report from its menu item, which hands it to xdg-open, and returns SearchReport.htm.</summary>
     Private Shared Function Report(item As MenuItem) As String
-        Try
-            item.PerformClick()
-        Catch ex As ComponentModel.Win32Exception
-        End Try
+        item.PerformClick()
         Return File.ReadAllText(Path.Combine(Application.StartupPath, "SearchReport.htm"))
     End Function
 
@@ -36,6 +32,7 @@ Public Class ReportTests
                    Assert.Equal(rows, CountOf(htm, "<tr><td>"))
                    Assert.Contains("<td>[SalesDW].[dbo].[SalesStaging]</td>", htm)
                    Assert.Contains("LIKE &#39;Sales%&#39;", htm)
+                   Assert.True(main.Visible)
                    main.Close()
                End Sub)
     End Sub

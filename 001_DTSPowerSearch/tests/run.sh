@@ -1,13 +1,14 @@
 #!/usr/bin/env bash
 # Builds everything and runs all tests under Mono on a virtual X display, with the SQL Server
 # stand-in running beside them (server "localhost", login sa / DtsTest1). Settings, the servers'
-# package folders and the program's files go to a fresh temporary folder.
+# package folders and the program's files go to a fresh temporary folder. xdg-open, which the
+# program hands its reports to, finds no desktop files there and opens them with `true`, no browser.
 set -euo pipefail
 root=$(cd "$(dirname "$0")/../.." && pwd)
 dotnet build "$root/001_DTSPowerSearch/tests/DTSPowerSearch.Tests.vbproj" -nologo -v q -clp:ErrorsOnly
 dotnet build "$root/stubs/SqlServer/SqlServer.csproj" -nologo -v q -clp:ErrorsOnly
 work=$(mktemp -d)
-export HOME=$work/home MONO_IOMAP=all DTS_SERVERS=$work/servers SQL_LOGIN=sa SQL_PASSWORD=DtsTest1
+export HOME=$work/home MONO_IOMAP=all DTS_SERVERS=$work/servers SQL_LOGIN=sa SQL_PASSWORD=DtsTest1 XDG_DATA_DIRS=$work BROWSER=true
 mkdir -p "$HOME" "$DTS_SERVERS/localhost"
 server=
 trap 'if [ -n "$server" ]; then kill $server; fi; rm -rf "$work"' EXIT
