@@ -49,22 +49,8 @@ Friend Class frmAddFilePath
 #End Region
 
 #Region "Browse folder"
-    Private Structure BrowseInfo
-        Public hWndOwner As Integer
-        Public pIDLRoot As Integer
-        Public pszDisplayName As Integer
-        Public lpszTitle As Integer
-        Public ulFlags As Integer
-        Public lpfnCallback As Integer
-        Public lParam As Integer
-        Public iImage As Integer
-    End Structure
     Private Const BIF_RETURNONLYFSDIRS As Short = 1
     Private Const MAX_PATH As Short = 260
-    Private Declare Function lstrcat Lib "kernel32" Alias "lstrcatA" (ByVal lpString1 As String, ByVal lpString2 As String) As Int32
-    Private Declare Function SHBrowseForFolder Lib "shell32" (ByRef lpbi As BrowseInfo) As Int32
-    Private Declare Function SHGetPathFromIDList Lib "shell32" (ByVal pidList As Int32, ByVal lpBuffer As String) As Int32
-    Private Declare Sub CoTaskMemFree Lib "ole32.dll" (ByVal hMem As Int32)
 
     Private Sub btnBrowse_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnBrowse.Click
         Dim lpIDList As Integer

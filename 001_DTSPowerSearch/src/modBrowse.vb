@@ -1,7 +1,7 @@
 ''' <summary>
-''' The shell folder picker behind the Browse buttons of the import and export dialogs (the same
-''' declarations frmAddFilePath keeps for itself). These are Windows DLLs: where they are missing
-''' the Browse buttons fail, and a path typed into the text box works as usual.
+''' The shell folder picker behind the Browse buttons of the Add File Path, import and export
+''' dialogs. These are Windows DLLs: where they are missing the Browse buttons fail, and a path
+''' typed into the text box works as usual.
 ''' </summary>
 Module modBrowse
 
