@@ -60,11 +60,12 @@ Friend Class frmAddFilePath
 
         With udtBI
             .hWndOwner = Me.Handle.ToInt32()
-            .lpszTitle = lstrcat("C:\", "")
+            .lpszTitle = Runtime.InteropServices.Marshal.StringToHGlobalAnsi("C:\").ToInt32()
             .ulFlags = 1 'BIF_RETURNONLYFSDIRS
         End With
 
         lpIDList = SHBrowseForFolder(udtBI)
+        Runtime.InteropServices.Marshal.FreeHGlobal(New IntPtr(udtBI.lpszTitle))
 
         If lpIDList Then
             sBuffer = New String(vbNullChar, MAX_PATH)
@@ -80,9 +81,8 @@ Friend Class frmAddFilePath
             If iNull Then
                 sBuffer = Microsoft.VisualBasic.Left(sBuffer, iNull - 1)
             End If
+            Me.txtPath.Text = sBuffer
         End If
-
-        Me.txtPath.Text = sBuffer
     End Sub
 #End Region
 

@@ -75,6 +75,9 @@ Friend Class frmExportDtsPackages
             ' With nothing checked, the export returns without touching the progress bar or
             ' status.
             If nbrChecked = 0 Then Exit Sub
+            ' No second export and no close while this one runs: Status lets their clicks through.
+            btnExport.Enabled = False
+            btnClose.Enabled = False
 
             'SET UP PROGRESSBAR
             Try
@@ -105,6 +108,8 @@ Friend Class frmExportDtsPackages
         Catch ex As Exception
             HandleException(ex) 'TOP LEVEL PROC - DO NOT THROW ERROR
         End Try
+        btnExport.Enabled = True
+        btnClose.Enabled = True
 
     End Sub
 
@@ -152,6 +157,7 @@ Friend Class frmExportDtsPackages
             Catch ex As Exception
                 .SubItems(2).Text = "Can't Execute sp_enum_dtspackages - " & Err.Description
                 .BackColor = Color.Salmon
+                cn.Close()
                 Exit Sub
             End Try
 
@@ -195,7 +201,7 @@ Friend Class frmExportDtsPackages
                 ' Trims the array so UBound equals the number of names found, which the progress
                 ' step divides by.
                 ReDim Preserve dtsName(dtsCounter)
-                For dtsCounter = 0 To UBound(dtsName)
+                For dtsCounter = 1 To UBound(dtsName)
                     Status("Exporting " & server & " - " & dtsName(dtsCounter))
                     Dim pkg As Package2 = New Package2Class
                     Try
@@ -224,9 +230,11 @@ Friend Class frmExportDtsPackages
                                 'TRY TO SAVE LOCALLY
                                 pkg.SaveToStorageFile(targetName & ".dts", "", "", "", True)
                         End Select
-                    Catch : End Try
-                    ' The empty Catch means this is also reached when loading or saving throws.
-                    ' Only the two Continue For cases skip the count and the progress update.
+                    Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                        Continue For
+                    End Try
+                    ' A package skipped or failed above leaves out the count and the progress update.
                     packagesExported += 1
                     If Trim(.SubItems(2).Text) = "" Then
                         .SubItems(2).Text = "1"
@@ -242,6 +250,7 @@ Friend Class frmExportDtsPackages
                 Next
             Catch ex As Exception
                 MsgBox(Err.Source & " - " & Err.Description, MsgBoxStyle.OKOnly + MsgBoxStyle.Critical, "Error")
+                cn.Close()
             End Try
 
             
@@ -329,11 +338,12 @@ L0:     MsgBox("Error creating folder " & path & vbCrLf & Err.Description)
         Dim uBrowse As modBrowse.BrowseInfo
         With uBrowse
             .hWndOwner = Me.Handle.ToInt32
-            .lpszTitle = lstrcat("C:\", "")
+            .lpszTitle = Runtime.InteropServices.Marshal.StringToHGlobalAnsi("C:\").ToInt32()
             .ulFlags = &H1
         End With
 
         hlItem = SHBrowseForFolder(uBrowse)
+        Runtime.InteropServices.Marshal.FreeHGlobal(New IntPtr(uBrowse.lpszTitle))
 
         If hlItem Then
 
@@ -347,9 +357,8 @@ L0:     MsgBox("Error creating folder " & path & vbCrLf & Err.Description)
 
             i = InStr(msg, Chr(0))
             If i Then msg = Microsoft.VisualBasic.Left(msg, i - 1)
+            Me.txtPath.Text = msg
         End If
-
-        Me.txtPath.Text = msg
     End Sub
 
     Private Sub txtPath_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtPath.TextChanged

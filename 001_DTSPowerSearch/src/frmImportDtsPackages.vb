@@ -82,13 +82,13 @@ Public Class frmImportDtsPackages
 
             With bi
                 .hWndOwner = Me.Handle.ToInt32
-                .lpszTitle = lstrcat("C:\", "")
+                .lpszTitle = Runtime.InteropServices.Marshal.StringToHGlobalAnsi("C:\").ToInt32()
                 .ulFlags = 1
             End With
 
             idlist = SHBrowseForFolder(bi)
-            ' SHBrowseForFolder returns zero when the dialog is cancelled. Then path stays Nothing
-            ' and the text box is cleared.
+            Runtime.InteropServices.Marshal.FreeHGlobal(New IntPtr(bi.lpszTitle))
+            ' SHBrowseForFolder returns zero when the dialog is cancelled, and the path typed stays.
             If idlist Then
                 ' Fixed 260-character buffer of nulls for the API to write into. The result is cut
                 ' at the first null, so "C:\Temp" gives fpos 8 and keeps 7 characters.
@@ -100,8 +100,8 @@ Public Class frmImportDtsPackages
                 If fpos Then
                     path = Microsoft.VisualBasic.Left(path, fpos - 1)
                 End If
+                txtPath.Text = path
             End If
-            txtPath.Text = path
 
         Catch ex As Exception
             HandleException(ex)
@@ -121,6 +121,7 @@ Public Class frmImportDtsPackages
             Status("No .dts files found")
             Return
         End If
+        Dim importedBefore As Integer = packagesImported
         MouseBusy()
         ProgressBar1.Minimum = 0
         ProgressBar1.Maximum = fileNames.Count
@@ -131,7 +132,7 @@ Public Class frmImportDtsPackages
             ProgressBar1.Value = n + 1
             ImportDtsPackage(fileName)
         Next
-        Status("Imported " & fileNames.Count & " DTS Packages")
+        Status("Imported " & (packagesImported - importedBefore) & " DTS Packages")
         MouseNormal()
     End Sub
 
@@ -169,7 +170,8 @@ Public Class frmImportDtsPackages
                     "", "", "", "", True)
             End Select
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+            Return
         End Try
         packagesImported += 1
     End Sub

@@ -21,7 +21,7 @@ Partial Public Class frmMain
         DisplayTitle()
         lvResults.Items.Clear()
         cboSearchText.Text = ""
-        cboSearchType.Text = "Plain Text"
+        cboSearchType.Text = "Plain text"
         tvResults.Nodes.Clear()
         Status("Ready")
         cboSearchText.Focus()
@@ -141,6 +141,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub SaveAs()
+        Dim savedName As String = searchName
         If searchName = "" Then
             searchName = "Untitled"
         End If
@@ -148,12 +149,13 @@ Partial Public Class frmMain
         Do While True
             searchName = InputBox("Enter Name to Save Search As", "Enter Search Name", searchName)
             If searchName = "" Then
+                searchName = savedName
                 Exit Sub
             End If
             If SearchNameExists(searchName) Then
                 Select Case MsgBox(searchName & " already exists.  Do you want to replace it?", MsgBoxStyle.YesNoCancel, "Overwrite Search?")
                     Case MsgBoxResult.Cancel
-                        searchName = ""
+                        searchName = savedName
                         Exit Sub
                     Case MsgBoxResult.No
                     Case MsgBoxResult.Yes
@@ -199,7 +201,7 @@ Partial Public Class frmMain
             sql = "update search set SearchName=" & SqlString(searchName) & _
              ",SearchText=" & SqlString(cboSearchText.Text) & _
              ",SearchType=" & SqlString(cboSearchType.Text) & _
-             ",DateCreated=""" & Now() & """,DateModified=""" & Now() & """ where SearchID=" & searchID
+             ",DateModified=""" & Now() & """ where SearchID=" & searchID
             ExecuteSql(sql)
         Else
             sql = "insert into search (SearchName, SearchText, SearchType, DateCreated, DateModified) values (" & _
@@ -534,8 +536,8 @@ myerror:
                         ProgressBar1.Value = currentServerNbr
                     End If
                 End If
-                ' This counts every list item visited, checked or not.
-                nbrServersProcessed = nbrServersProcessed + 1
+                ' Only the checked items are searched, and counted.
+                If l.Checked Then nbrServersProcessed = nbrServersProcessed + 1
 
 
             Next
@@ -558,6 +560,11 @@ myerror:
             btnSearch.ImageIndex = 6
         Catch ex As Exception
             HandleException(ex)
+            ' A failed search ends as a finished one does, so the next Search starts afresh.
+            Timer1.Enabled = False
+            stopPressed = False
+            btnSearch.Text = "Search"
+            btnSearch.ImageIndex = 6
         End Try
 
     End Sub

@@ -559,6 +559,7 @@ DtsEnumError:
         l.SubItems(1).Text = "Can't Execute sp_enum_dtspackages"
         l.SubItems(2).Text = errorDescription
         l.BackColor = Color.Salmon
+        dbConnection.Close()
         Exit Function
 
 ConnectionError:
@@ -570,6 +571,7 @@ ConnectionError:
 ' Enumeration errors show a message box and leave the row's columns as they were set so far.
 EnumeratePackagesError:
         MsgBox(errorDescription, MsgBoxStyle.Critical, "Error")
+        dbConnection.Close()
         Exit Function
 
     End Function
@@ -712,14 +714,15 @@ EnumeratePackagesError:
         'used to display the elapsed time when searching
 
         Dim ElapsedHours As Integer
-        ' DateDiff counts interval boundaries crossed since startTime. Seconds are what remains
-        ' after whole hours and minutes, e.g. 3725 seconds shows "01:02:05".
+        ' Hours and minutes are whole ones of the seconds since startTime (DateDiff of hours or
+        ' minutes would count boundaries crossed). Seconds are what remains, e.g. 3725 seconds
+        ' shows "01:02:05".
         Dim ElapsedMinutes As Integer
         Dim ElapsedSeconds As Integer
         Dim ElapsedTime As String
 
-        ElapsedHours = CInt(RoundDown(DateDiff(DateInterval.Hour, startTime, Now)))
-        ElapsedMinutes = CInt(RoundDown(DateDiff(DateInterval.Minute, startTime, Now) - (60 * ElapsedHours)))
+        ElapsedHours = CInt(RoundDown(DateDiff(DateInterval.Second, startTime, Now) \ 3600))
+        ElapsedMinutes = CInt(RoundDown(DateDiff(DateInterval.Second, startTime, Now) \ 60 - (60 * ElapsedHours)))
         ElapsedSeconds = CInt(DateDiff(DateInterval.Second, startTime, Now) - ElapsedHours * 3600 - ElapsedMinutes * 60)
 
         ' Right keeps only the last two digits, so 123 hours shows as "23".

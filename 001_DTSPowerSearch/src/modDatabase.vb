@@ -49,6 +49,7 @@ err_execute:
         Return al
 err_select:
         MsgBox(Err.Description & vbCrLf & sql, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error Executing Select")
+        If Not dr Is Nothing Then dr.Close()
     End Function
     Public Function SqlString(ByVal s As String) As String
 

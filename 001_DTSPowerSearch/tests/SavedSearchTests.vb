@@ -34,6 +34,9 @@ Public Class SavedSearchTests
                    Ui.Answer("No")
                    main.mnuNew.PerformClick()
                    Assert.Equal(before, State(main) & main.Text)
+                   ' Plain text picked, then its label edited: New puts back the whole one, which Search takes.
+                   main.cboSearchType.SelectedIndex = 0
+                   main.cboSearchType.Text = "Plain"
                    Ui.Answer("Yes")
                    main.mnuNew.PerformClick()
                    Assert.Equal({"", "Plain text", "0", "0", "2"}, {main.cboSearchText.Text, main.cboSearchType.Text, CStr(main.lvResults.Items.Count), CStr(main.tvResults.Nodes.Count), CStr(main.lvServers.Items.Count)})

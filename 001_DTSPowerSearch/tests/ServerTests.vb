@@ -78,8 +78,11 @@ Public Class ServerTests
         Return Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(s) s).ToArray()
     End Function
 
-    ''' <summary>Runs Import DTS Packages from the folder into the first server; further answers
-    ''' (for the dialog's message boxes) are queued by the caller after this.</summary>
+    Private ImportStatus As String
+
+    ''' <summary>Runs Import DTS Packages from the folder into the first server, keeping the status
+    ''' line it ends with in ImportStatus; further answers (for the dialog's message boxes) are
+    ''' queued by the caller after this.</summary>
     Private Sub QueueImport(folder As String, subfolders As Boolean, Optional chooseServer As Boolean = True, Optional pw As String = Nothing)
         Ui.Answer(Sub(f)
                       Dim d = CType(f, frmImportDtsPackages)
@@ -88,6 +91,7 @@ Public Class ServerTests
                       If chooseServer Then d.cboServers.SelectedIndex = 0
                       If pw IsNot Nothing Then d.txtPassword.Text = pw
                       d.btnImport.PerformClick()
+                      ImportStatus = d.lblStatus.Text
                       d.btnClose.PerformClick()
                   End Sub)
     End Sub
@@ -179,6 +183,12 @@ Public Class ServerTests
                    Assert.Equal({"localhost", "2"}, {dialog.lvServers.Items.Cast(Of ListViewItem).Single().Text, dialog.lvServers.Items(0).SubItems(2).Text})
                    Assert.Equal({"Archive Cleanup.dts", "Nightly Sales Load.dts"}, Exported())
                    Assert.Equal(File.ReadAllLines(Path.Combine(Store, "Nightly Sales Load.dts"))(1), File.ReadAllLines(Path.Combine(Temp, "localhost", "Nightly Sales Load.dts"))(1))
+                   ' Again, with a folder where one file goes: that package fails, is shown and is not counted.
+                   File.Delete(Path.Combine(Temp, "localhost", "Archive Cleanup.dts"))
+                   Directory.CreateDirectory(Path.Combine(Temp, "localhost", "Archive Cleanup.dts"))
+                   Dim again = Export(main, Sub(d) Ui.Answer("OK"))
+                   Assert.Equal("1", again.lvServers.Items(0).SubItems(2).Text)
+                   Assert.Equal({"Export DTS Packages", "Error"}, Ui.Seen.Skip(3))
                    main.Close()
                End Sub)
     End Sub
@@ -255,11 +265,16 @@ Public Class ServerTests
                    Dim main = Session.OpenMain()
                    AddServer(main, "wrong")
                    QueueImport(Temp, False)
+                   Ui.Answer("OK")
                    main.mnuImportDtsPackages.PerformClick()
                    Assert.Empty(StoreFiles())
+                   Assert.Equal("Imported 0 DTS Packages", ImportStatus)
                    QueueImport(Temp, False, pw:=Password)
                    main.mnuImportDtsPackages.PerformClick()
                    Assert.Equal({"Nightly Sales Load.dts"}, StoreFiles())
+                   Assert.Equal("Imported 1 DTS Packages", ImportStatus)
+                   ' The refused login is shown, once.
+                   Assert.Equal({"Import DTS Packages", "Error", "Import DTS Packages"}, Ui.Seen.Skip(2))
                    main.Close()
                End Sub)
     End Sub
