@@ -15,7 +15,6 @@ Module modBrowse
         Public lParam As Integer
         Public iImage As Integer
     End Structure
-    Public Declare Function lstrcat Lib "kernel32" Alias "lstrcatA" (ByVal lpString1 As String, ByVal lpString2 As String) As Int32
     Public Declare Function SHBrowseForFolder Lib "shell32" (ByRef lpbi As BrowseInfo) As Int32
     Public Declare Function SHGetPathFromIDList Lib "shell32" (ByVal pidList As Int32, ByVal lpBuffer As String) As Int32
     Public Declare Sub CoTaskMemFree Lib "ole32.dll" (ByVal hMem As Int32)
