@@ -1,6 +1,6 @@
 // Stand-in for the DTS package runtime (there is no COM here): the objects of a package -
 // connections, tasks, steps, global variables, their properties - and their collections, as
-// managed classes behind the interfaces of 002_DTS/src/DTS.cs.
+// managed classes behind the interfaces of DTS/src/DTS.cs.
 using System;
 using System.Collections;
 using System.Collections.Generic;

@@ -5,7 +5,7 @@
 # program hands its reports to, finds no desktop files there and opens them with `true`, no browser.
 set -euo pipefail
 root=$(cd "$(dirname "$0")/../.." && pwd)
-dotnet build "$root/001_DTSPowerSearch/tests/DTSPowerSearch.Tests.vbproj" -nologo -v q -clp:ErrorsOnly
+dotnet build "$root/DTSPowerSearch/tests/DTSPowerSearch.Tests.vbproj" -nologo -v q -clp:ErrorsOnly
 dotnet build "$root/stubs/SqlServer/SqlServer.csproj" -nologo -v q -clp:ErrorsOnly
 work=$(mktemp -d)
 export HOME=$work/home MONO_IOMAP=all DTS_SERVERS=$work/servers SQL_LOGIN=sa SQL_PASSWORD=DtsTest1 XDG_DATA_DIRS=$work BROWSER=true
@@ -17,6 +17,6 @@ if [ -z "${NO_SQLSERVER:-}" ]; then
   server=$!
   for i in $(seq 50); do grep -q listening "$work/server.log" && break; sleep 0.2; done
 fi
-cp -r "$root/001_DTSPowerSearch/tests/bin/Debug/net48" "$work/bin"
+cp -r "$root/DTSPowerSearch/tests/bin/Debug/net48" "$work/bin"
 cd "$work/bin"
 xvfb-run -a mono xunit.console.exe DTSPowerSearch.Tests.dll -noappdomain -noshadow -parallel none "$@"
