@@ -1,15 +1,23 @@
 Option Strict On
 Option Explicit On 
 
+#Region " Imports "
+
 Imports System.ComponentModel
 Imports Microsoft.Win32
 Imports System.runtime.InteropServices
 Imports System.Web.UI
+Imports System.Data.DataTable
+Imports System.Threading
 
 Imports DTS
 Imports DTSHelper
 
 Imports DTSPowerSearch.PackageVersion
+Imports DTSPowerSearch.Common
+Imports DTSPowerSearch.DtsUtility
+
+#End Region
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -60,6 +68,8 @@ Partial Public Class frmMain
 
 #End Region
 
+#Region " Member Variables "
+
     ''' <summary>
     ''' Fields declared with Dim are Private. Until assigned, the Booleans are False, the
     ''' counters 0, the String and ArrayList fields Nothing, and startTime is DateTime.MinValue.
@@ -93,6 +103,7 @@ Partial Public Class frmMain
     ''' </summary>
     Dim nameSearchType As SearchTypeEnum
 
+    'Menus, context menus, and toolbars
     ''' <summary>
     ''' Handles clauses attach to whatever control these WithEvents fields hold, so assigning a
     ''' new instance to one of them moves its event handlers to that instance.
@@ -207,5 +218,6 @@ Partial Public Class frmMain
     Friend WithEvents ToolBarButton10 As System.Windows.Forms.ToolBarButton
     Friend WithEvents mnuCheckAll As System.Windows.Forms.MenuItem
     Friend WithEvents ToolBarButton11 As System.Windows.Forms.ToolBarButton
+#End Region
 
 End Class
