@@ -579,14 +579,14 @@ myerror:
         dtsFiles = FindDTSPackages(FilePath, tag(3) = "FS")
         Dim filePathArray() As String
         Dim nbrFilesProcessed As Integer
-        Dim dtsObjectPackageOnlyPath As String
+        Dim packageFilePath As String
         Dim matchCount As Integer
         Dim nbrMatches As Integer
         ' The total counts all files found, including those the name filter later excludes.
         l.SubItems(1).Text = dtsFiles.Count
 
-        For Each dtsObjectPackageOnlyPath In dtsFiles
-            filePathArray = Split(dtsObjectPackageOnlyPath, IO.Path.DirectorySeparatorChar)
+        For Each packageFilePath In dtsFiles
+            filePathArray = Split(packageFilePath, IO.Path.DirectorySeparatorChar)
             Dim dtsShortPackageFileName As String
             dtsShortPackageFileName = filePathArray(UBound(filePathArray))
             ' Strip a ".DTS" extension in any letter case so the name filter sees "Load" for
@@ -609,13 +609,13 @@ myerror:
                 DTSPackage = New Package2Class
                 Dim loadResult As LoadPackageResult
                 ' Files are loaded with empty server, user and password arguments.
-                loadResult = LoadDtsPackage(DTSPackage, dtsObjectPackageOnlyPath, "", "", "")
+                loadResult = LoadDtsPackage(DTSPackage, packageFilePath, "", "", "")
                 Select Case loadResult
                     Case LoadPackageResult.Success
                         Application.DoEvents()
                         ' Drop the file name so the folder stands in as the server label, e.g.
                         ' "C:\pkgs\Load.dts" gives "C:\pkgs".
-                        filePathArray = Split(dtsObjectPackageOnlyPath, IO.Path.DirectorySeparatorChar)
+                        filePathArray = Split(packageFilePath, IO.Path.DirectorySeparatorChar)
                         ReDim Preserve filePathArray(UBound(filePathArray) - 1)
 
                         Dim serverAndFolder As String

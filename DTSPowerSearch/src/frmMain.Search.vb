@@ -33,11 +33,11 @@ Partial Public Class frmMain
         Dim NewPackage As DTS.Package2
         Dim tempPackageName As String
         Dim numMatches As Integer
-        Dim totalMatches As Long
+        Dim fileMatches As Long
 
         Status("Searching " & fileName)
 
-        totalMatches = 0
+        fileMatches = 0
 
         ' A ".dts" file is checked by its name alone, as in a folder search, e.g.
         ' "C:\pkgs\Load.dts" is checked as "Load". Any other name is checked whole.
@@ -78,7 +78,7 @@ Partial Public Class frmMain
 
         'Search the package
         numMatches = CInt(SearchDTSPackage(fileName, searchString, searchType, NewPackage))
-        totalMatches = totalMatches + numMatches
+        fileMatches = fileMatches + numMatches
 
         If numMatches > 0 Then
             l.SubItems(2).Text = "1"
@@ -86,7 +86,7 @@ Partial Public Class frmMain
             l.SubItems(2).Text = "0"
         End If
 
-        Return totalMatches
+        Return fileMatches
 
     End Function
 
@@ -121,14 +121,14 @@ Partial Public Class frmMain
             End If
             ' The last argument is the image index given to each result row of this object type.
             ' PopulateNodes reuses it for the object-type node.
-            numMatches = CLng(numMatches + SearchProperties(server, _
-                                                            searchString, _
-                                                            searchType, _
-                                                            DtsPackageName, _
-                                                            "Connection", _
-                                                            ctn.Name, _
-                                                            ctn.Properties, _
-                                                            15))
+            numMatches = numMatches + SearchProperties(server, _
+                                                       searchString, _
+                                                       searchType, _
+                                                       DtsPackageName, _
+                                                       "Connection", _
+                                                       ctn.Name, _
+                                                       ctn.Properties, _
+                                                       CONNECTION_ICON)
             objectsSearched = objectsSearched + 1
         Next
 
@@ -137,14 +137,14 @@ Partial Public Class frmMain
             If stopPressed Or maxSearchResultsReached Then
                 GoTo ExitWithoutDoEvents
             End If
-            numMatches = CLng(numMatches + SearchProperties(server, _
-                                                            searchString, _
-                                                            searchType, _
-                                                            DtsPackageName, _
-                                                            "Property", _
-                                                            prp.Name, _
-                                                            prp.Properties, _
-                                                            13))
+            numMatches = numMatches + SearchProperties(server, _
+                                                       searchString, _
+                                                       searchType, _
+                                                       DtsPackageName, _
+                                                       "Property", _
+                                                       prp.Name, _
+                                                       prp.Properties, _
+                                                       PROPERTY_ICON)
             objectsSearched = objectsSearched + 1
         Next
 
@@ -153,14 +153,14 @@ Partial Public Class frmMain
             If stopPressed Or maxSearchResultsReached Then
                 GoTo ExitWithoutDoEvents
             End If
-            numMatches = CLng(numMatches + SearchProperties(server, _
-                                                            searchString, _
-                                                            searchType, _
-                                                            DtsPackageName, _
-                                                            "Task", _
-                                                            tsk.Name, _
-                                                            tsk.Properties, _
-                                                            9))
+            numMatches = numMatches + SearchProperties(server, _
+                                                       searchString, _
+                                                       searchType, _
+                                                       DtsPackageName, _
+                                                       "Task", _
+                                                       tsk.Name, _
+                                                       tsk.Properties, _
+                                                       TASK_ICON)
             objectsSearched = objectsSearched + 1
         Next
 
@@ -169,14 +169,14 @@ Partial Public Class frmMain
             If stopPressed Or maxSearchResultsReached Then
                 GoTo ExitWithoutDoEvents
             End If
-            numMatches = CLng(numMatches + SearchProperties(server, _
-                                                            searchString, _
-                                                            searchType, _
-                                                            DtsPackageName, _
-                                                            "Global Variable", _
-                                                            gbv.Name, _
-                                                            gbv.Properties, _
-                                                            18))
+            numMatches = numMatches + SearchProperties(server, _
+                                                       searchString, _
+                                                       searchType, _
+                                                       DtsPackageName, _
+                                                       "Global Variable", _
+                                                       gbv.Name, _
+                                                       gbv.Properties, _
+                                                       GLOBAL_VARIABLE_ICON)
             objectsSearched = objectsSearched + 1
         Next
 
@@ -185,18 +185,18 @@ Partial Public Class frmMain
             If stopPressed Or maxSearchResultsReached Then
                 GoTo ExitWithoutDoEvents
             End If
-            numMatches = CLng(numMatches + SearchProperties(server, _
-                                                            searchString, _
-                                                            searchType, _
-                                                            DtsPackageName, _
-                                                            "Step", _
-                                                            stp.Name, _
-                                                            stp.Properties, _
-                                                            17))
+            numMatches = numMatches + SearchProperties(server, _
+                                                       searchString, _
+                                                       searchType, _
+                                                       DtsPackageName, _
+                                                       "Step", _
+                                                       stp.Name, _
+                                                       stp.Properties, _
+                                                       STEP_ICON)
             objectsSearched = objectsSearched + 1
         Next
 
-        'Occurs If user presses Stop button or max search results Is reached
+        'Occurs if user presses Stop button or max search results is reached
 ExitWithoutDoEvents:
 
         dtsPackagesSearched = dtsPackagesSearched + 1
@@ -281,9 +281,9 @@ ExitWithoutDoEvents:
                     Try
                         'the catching of an exception is probably due to the Property Values 
                         'property of a Task, which searching should be skipped for now ver 3.3
-                        Dim x As Integer
+                        Dim skipNested As Integer
 
-                        x = 0
+                        skipNested = 0
 
                         ' A nested collection of exactly five items named Value, Name, Type, Get
                         ' and Set, at indexes 1 to 5, is not searched into. Every other non-empty
@@ -291,10 +291,10 @@ ExitWithoutDoEvents:
                         If Not (prp.Properties.Count <> 5 OrElse prp.Properties.Item(1).Name <> "Value" _
                            OrElse prp.Properties.Item(2).Name <> "Name" OrElse prp.Properties.Item(3).Name <> "Type" _
                            OrElse prp.Properties.Item(4).Name <> "Get" OrElse prp.Properties.Item(5).Name <> "Set") Then
-                            x = 1
+                            skipNested = 1
                         End If
 
-                        If x = 0 Then
+                        If skipNested = 0 Then
                             numMatches = numMatches + SearchProperties(server, _
                                                                        searchString, _
                                                                        searchType, _
@@ -498,7 +498,7 @@ ExitWithoutDoEvents:
         End Try
 
         Dim numMatches As Integer
-        Dim totalMatches As Long
+        Dim serverMatches As Long
 
         'Search through each package found
         For i As Integer = 1 To UBound(dtsPackages)
@@ -522,9 +522,9 @@ ExitWithoutDoEvents:
 
                 Select Case result
                     Case LoadPackageResult.Password_Needed
-                        Continue For    'pkgControl already updated appropriately
+                        Continue For    'the package is skipped
                     Case LoadPackageResult.Other
-                        Continue For    'pkgControl already updated appropriately
+                        Continue For    'the package is skipped
                 End Select
 
                 'Search the package
@@ -532,7 +532,7 @@ ExitWithoutDoEvents:
                                                    searchString, _
                                                    searchType, _
                                                    NewPackage))
-                totalMatches = totalMatches + numMatches
+                serverMatches = serverMatches + numMatches
 
                 If numMatches > 0 Then
                     If Trim(l.SubItems(2).Text) = "" Then
@@ -551,7 +551,7 @@ ExitWithoutDoEvents:
 
         Next
 
-        SearchServer = totalMatches
+        SearchServer = serverMatches
 
         Exit Function
 
@@ -593,7 +593,7 @@ EnumeratePackagesError:
 
         'Create Parent Node
         Dim ParentNode As TreeNode
-        ParentNode = New TreeNode("All (" & CStr(lvResults.Items.Count) & ")", 10, 10)
+        ParentNode = New TreeNode("All (" & CStr(lvResults.Items.Count) & ")", WORLD_ICON, WORLD_ICON)
         tvResults.Nodes.Add(ParentNode)
 
         Dim l As ListViewItem
@@ -603,10 +603,10 @@ EnumeratePackagesError:
         Dim ActiveObjectName As String = ""
         Dim SmallIcon As Integer
         Dim i As Integer, matchstring As String
-        Dim tnChild4 As TreeNode
-        Dim tnChild3 As TreeNode
-        Dim tnChild2 As TreeNode
-        Dim tnChild1 As TreeNode
+        Dim serverNode As TreeNode
+        Dim packageNode As TreeNode
+        Dim objectTypeNode As TreeNode
+        Dim objectNameNode As TreeNode
 
         ' New nodes start whenever a level's text differs from the previous row, so rows must be
         ' contiguous per group. The same group appearing in separate runs of rows would get
@@ -615,8 +615,8 @@ EnumeratePackagesError:
             'If Server Node incomplete
             If ActiveServer <> l.Text Then
 
-                ' Icon 11 is used when the row's server isn't listed in lvServers.
-                SmallIcon = 11  'default computer icon used if index can't be found
+                ' The server icon is used when the row's server isn't listed in lvServers.
+                SmallIcon = SERVER_ICON  'default computer icon used if index can't be found
                 For i = 0 To lvServers.Items.Count - 1
                     If lvServers.Items(i).Text = l.Text Then
                         SmallIcon = lvServers.Items(i).ImageIndex
@@ -626,9 +626,9 @@ EnumeratePackagesError:
 
                 ActiveServer = l.Text
 
-                tnChild4 = New TreeNode(l.Text & " (" & CountServerMatches(l.Text, matchstring) & ")", SmallIcon, SmallIcon)
-                ParentNode.Nodes.Add(tnChild4)
-                tnChild4.Tag = matchstring
+                serverNode = New TreeNode(l.Text & " (" & CountServerMatches(l.Text, matchstring) & ")", SmallIcon, SmallIcon)
+                ParentNode.Nodes.Add(serverNode)
+                serverNode.Tag = matchstring
 
                 ' Resetting here forces a new package node under a new server even when the
                 ' package name repeats.
@@ -638,9 +638,9 @@ EnumeratePackagesError:
             'If Package Node incomplete
             If ActivePackage <> l.SubItems(1).Text Then
                 ActivePackage = l.SubItems(1).Text
-                tnChild3 = New TreeNode(l.SubItems(1).Text & " (" & CountPackageMatches(l.Text, l.SubItems(1).Text, matchstring) & ")", 16, 16)
-                tnChild4.Nodes.Add(tnChild3)
-                tnChild3.Tag = matchstring
+                packageNode = New TreeNode(l.SubItems(1).Text & " (" & CountPackageMatches(l.Text, l.SubItems(1).Text, matchstring) & ")", DTS_PACKAGE_ICON, DTS_PACKAGE_ICON)
+                serverNode.Nodes.Add(packageNode)
+                packageNode.Tag = matchstring
                 ActiveObjectType = ""
                 ActiveObjectName = ""
             End If
@@ -648,20 +648,20 @@ EnumeratePackagesError:
             'If Object Type incomplete
             If ActiveObjectType <> l.SubItems(2).Text Then
                 ActiveObjectType = l.SubItems(2).Text
-                tnChild2 = New TreeNode(l.SubItems(2).Text & " (" & CountObjectTypeMatches(l.Text, l.SubItems(1).Text, l.SubItems(2).Text, matchstring) & ")", l.ImageIndex, l.ImageIndex)
-                If Not tnChild3 Is Nothing Then
-                    If Not tnChild3.Nodes Is Nothing Then tnChild3.Nodes.Add(tnChild2)
+                objectTypeNode = New TreeNode(l.SubItems(2).Text & " (" & CountObjectTypeMatches(l.Text, l.SubItems(1).Text, l.SubItems(2).Text, matchstring) & ")", l.ImageIndex, l.ImageIndex)
+                If Not packageNode Is Nothing Then
+                    If Not packageNode.Nodes Is Nothing Then packageNode.Nodes.Add(objectTypeNode)
                 End If
-                tnChild2.Tag = matchstring
+                objectTypeNode.Tag = matchstring
                 ActiveObjectName = ""
             End If
 
             'If Object Name incomplete
             If ActiveObjectName <> l.SubItems(3).Text Then
                 ActiveObjectName = l.SubItems(3).Text
-                tnChild1 = New TreeNode(l.SubItems(3).Text & " (" & CountObjectNameMatches(l.Text, l.SubItems(1).Text, l.SubItems(2).Text, l.SubItems(3).Text, matchstring) & ")", 13, 13)
-                tnChild2.Nodes.Add(tnChild1)
-                tnChild1.Tag = matchstring
+                objectNameNode = New TreeNode(l.SubItems(3).Text & " (" & CountObjectNameMatches(l.Text, l.SubItems(1).Text, l.SubItems(2).Text, l.SubItems(3).Text, matchstring) & ")", PROPERTY_ICON, PROPERTY_ICON)
+                objectTypeNode.Nodes.Add(objectNameNode)
+                objectNameNode.Tag = matchstring
             End If
 
         Next
@@ -679,14 +679,14 @@ EnumeratePackagesError:
         ' first. A three-letter extension pattern in Directory.GetFiles also matches longer
         ' extensions that begin with it.
         Dim thisDir As String, subFile As String
-        Dim ss As String, ssArray() As String
+        Dim dtsFile As String, dtsFiles() As String
 
         Dim alFiles As New ArrayList
 
-        ssArray = Directory.GetFiles(path, "*.dts")
+        dtsFiles = Directory.GetFiles(path, "*.dts")
 
-        For Each ss In ssArray
-            alFiles.Add(ss)
+        For Each dtsFile In dtsFiles
+            alFiles.Add(dtsFile)
         Next
 
         If Not searchSubdirectories Then
@@ -769,22 +769,22 @@ ErrorHandler:
     Private Function CountServerMatches(ByVal server As String, _
                                         ByRef matchstring As String) As Integer
 
-        ' nbrMatches is the 1-based position in SearchResults, not a match count. NbrInstances is
-        ' the count returned, and matchstring lists the matching positions, e.g. "1,4,5".
-        Dim nbrMatches As Integer = 0
+        ' resultNumber is the 1-based position in SearchResults. NbrInstances is the count
+        ' returned, and matchstring lists the matching positions, e.g. "1,4,5".
+        Dim resultNumber As Integer = 0
         Dim NbrInstances As Integer = 0
         Dim sr As SearchResult
 
         matchstring = ""
 
         For Each sr In SearchResults
-            nbrMatches = nbrMatches + 1
+            resultNumber = resultNumber + 1
             If sr.server = server Then
                 NbrInstances = NbrInstances + 1
                 If matchstring = "" Then
-                    matchstring = CStr(nbrMatches)
+                    matchstring = CStr(resultNumber)
                 Else
-                    matchstring = matchstring & "," & CStr(nbrMatches)
+                    matchstring = matchstring & "," & CStr(resultNumber)
                 End If
             End If
         Next
@@ -801,20 +801,20 @@ ErrorHandler:
                                          ByRef matchstring As String) As Integer
 
         ' Same scan as CountServerMatches, narrowed to one package on the server.
-        Dim nbrMatches As Integer = 0
+        Dim resultNumber As Integer = 0
         Dim NbrInstances As Integer = 0
         Dim sr As SearchResult
 
         matchstring = ""
 
         For Each sr In SearchResults
-            nbrMatches = nbrMatches + 1
+            resultNumber = resultNumber + 1
             If sr.server = server And sr.DTSPackage = package Then
                 NbrInstances = NbrInstances + 1
                 If matchstring = "" Then
-                    matchstring = CStr(nbrMatches)
+                    matchstring = CStr(resultNumber)
                 Else
-                    matchstring = matchstring & "," & CStr(nbrMatches)
+                    matchstring = matchstring & "," & CStr(resultNumber)
                 End If
             End If
         Next
@@ -832,20 +832,20 @@ ErrorHandler:
                                             ByRef matchstring As String) As Integer
 
         ' Same scan, narrowed further to one object type.
-        Dim nbrMatches As Integer = 0
+        Dim resultNumber As Integer = 0
         Dim NbrInstances As Integer = 0
         Dim sr As SearchResult
 
         matchstring = ""
 
         For Each sr In SearchResults
-            nbrMatches = nbrMatches + 1
+            resultNumber = resultNumber + 1
             If sr.server = server And sr.DTSPackage = package And sr.ObjectType = ObjectType Then
                 NbrInstances = NbrInstances + 1
                 If matchstring = "" Then
-                    matchstring = CStr(nbrMatches)
+                    matchstring = CStr(resultNumber)
                 Else
-                    matchstring = matchstring & "," & CStr(nbrMatches)
+                    matchstring = matchstring & "," & CStr(resultNumber)
                 End If
             End If
         Next
@@ -864,21 +864,21 @@ ErrorHandler:
                                             ByRef matchstring As String) As Integer
 
         ' Same scan, narrowed further to one object name.
-        Dim nbrMatches As Integer = 0
+        Dim resultNumber As Integer = 0
         Dim NbrInstances As Integer = 0
         Dim sr As SearchResult
 
         matchstring = ""
 
         For Each sr In SearchResults
-            nbrMatches = nbrMatches + 1
+            resultNumber = resultNumber + 1
             If sr.server = server And sr.DTSPackage = package And _
                sr.ObjectType = ObjectType And sr.ObjectName = ObjectName Then
                 NbrInstances = NbrInstances + 1
                 If matchstring = "" Then
-                    matchstring = CStr(nbrMatches)
+                    matchstring = CStr(resultNumber)
                 Else
-                    matchstring = matchstring & "," & CStr(nbrMatches)
+                    matchstring = matchstring & "," & CStr(resultNumber)
                 End If
             End If
         Next

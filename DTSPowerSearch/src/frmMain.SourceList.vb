@@ -184,9 +184,9 @@ Partial Public Class frmMain
       If .FileName = "" Then
         Exit Sub
       Else
-        ' Image index 2 marks a .dts file, and three empty subitems are added so the row fills the
+        ' FILE_ICON marks a .dts file, and three empty subitems are added so the row fills the
         ' same columns as server rows.
-        item = Me.lvServers.Items.Add(.FileName, 2)
+        item = Me.lvServers.Items.Add(.FileName, FILE_ICON)
         item.SubItems.Add("")
         item.SubItems.Add("")
         item.SubItems.Add("")
@@ -310,7 +310,7 @@ Partial Public Class frmMain
     ' The third subitem holds the login mode; scanned servers default to Windows
     ' Authentication.
     item.SubItems.Add("Windows Authentication")
-    item.ImageIndex = 11
+    item.ImageIndex = SERVER_ICON
     item.Tag = field
   End Sub
 
@@ -583,33 +583,29 @@ Partial Public Class frmMain
   Private Sub tvResults_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvResults.AfterSelect
 
     Try
-      Dim tmpSearchResults() As String
-      Dim tmpResIndex As Integer
-      Dim tmpList As String
-      Dim tmpResult As modMain.SearchResult
+      Dim resultNumbers() As String
+      Dim result As modMain.SearchResult
 
       Me.lvResults.Items.Clear()
 
       ' The "All" node lists every result and returns early, so it skips the SetColors and
       ' EnableColumnSorting calls below.
       If Me.tvResults.SelectedNode.Text Like "All (*" Then
-        For Each tmpResult In Me.SearchResults
-          AddSearchResultToListView(tmpResult)
+        For Each result In Me.SearchResults
+          AddSearchResultToListView(result)
         Next
         Exit Sub
       End If
 
       ' Every node except "All (...)" carries a comma-separated list of one-based result numbers
       ' in its Tag; "3,7" shows SearchResults(2) and SearchResults(6).
-      tmpList = CType(tvResults.SelectedNode.Tag, String)
-      tmpSearchResults = Split(tmpList, ",")
+      resultNumbers = Split(CType(tvResults.SelectedNode.Tag, String), ",")
 
       Me.lvResults.Items.Clear()
-      For Each tmpStr As String In tmpSearchResults
-        tmpResIndex = CInt(tmpStr)
+      For Each resultNumber As String In resultNumbers
         ' The one-based number from the node Tag is turned into a zero-based index here.
-        tmpResult = SearchResults(tmpResIndex - 1)     'Notice that the report index is one based and the SearchResults array is base zero
-        AddSearchResultToListView(tmpResult)
+        result = SearchResults(CInt(resultNumber) - 1)     'Notice that the report index is one based and the SearchResults array is base zero
+        AddSearchResultToListView(result)
       Next
 
       Me.lvResults.SetColors()
