@@ -61,7 +61,7 @@ Friend Class frmAddFilePath
         With udtBI
             .hWndOwner = Me.Handle.ToInt32()
             .lpszTitle = Runtime.InteropServices.Marshal.StringToHGlobalAnsi("C:\").ToInt32()
-            .ulFlags = 1 'BIF_RETURNONLYFSDIRS
+            .ulFlags = BIF_RETURNONLYFSDIRS
         End With
 
         lpIDList = SHBrowseForFolder(udtBI)
@@ -101,18 +101,18 @@ Friend Class frmAddFilePath
             listViewItem = listItem
             listViewItem.Text = Trim(txtPath.Text)
         Else
-            listViewItem = mainForm.lvServers.Items.Add(Trim(txtPath.Text), 8)
+            listViewItem = mainForm.lvServers.Items.Add(Trim(txtPath.Text), FILE_PATH_ICON)
         End If
-        ' Drive/server, created, dts version, F or FS
+        ' Tag: element 3 is "F" for the folder only or "FS" to search its subfolders too.
         Dim sarray(3) As String
         ' Editing assumes the item already has subitems 1 to 3. Adding builds them in the order
-        ' created, dts version, then the subfolder column.
+        ' total packages, matching packages, then the options column.
         If isEdit Then
             listViewItem.SubItems(1).Text = ""
             listViewItem.SubItems(2).Text = ""
         Else
-            listViewItem.SubItems.Add("") 'created
-            listViewItem.SubItems.Add("") 'dts version
+            listViewItem.SubItems.Add("") 'total DTS packages
+            listViewItem.SubItems.Add("") 'matching DTS packages
         End If
         If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
             If isEdit Then

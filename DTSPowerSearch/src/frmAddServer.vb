@@ -50,7 +50,7 @@ Friend Class frmAddServer
             listViewItem.SubItems(2).Text = ""
             listViewItem.SubItems(3).Text = authentication
         Else
-            listViewItem = mainForm.lvServers.Items.Add(Trim(txtServer.Text), 11)
+            listViewItem = mainForm.lvServers.Items.Add(Trim(txtServer.Text), SERVER_ICON)
             listViewItem.SubItems.Add("")
             listViewItem.SubItems.Add("")
             listViewItem.SubItems.Add(authentication)

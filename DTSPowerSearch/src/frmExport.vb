@@ -86,11 +86,11 @@ Public Class frmExport
 			dt.Columns.Add("PropertyValue")
 
 			Dim sr As modMain.SearchResult
-			Dim myArray() As Object
+			Dim rowValues() As Object
 			For Each sr In SearchResults
 				' Values must stay in the same order as the columns added above.
-				myArray = New Object() {sr.server, sr.DTSPackage, sr.ObjectType, sr.ObjectName, sr.PropertyName, sr.PropertyValue}
-				dt.Rows.Add(myArray)
+				rowValues = New Object() {sr.server, sr.DTSPackage, sr.ObjectType, sr.ObjectName, sr.PropertyName, sr.PropertyValue}
+				dt.Rows.Add(rowValues)
 			Next
 
 			Dim sw As System.IO.StreamWriter

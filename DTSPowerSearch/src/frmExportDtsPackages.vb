@@ -166,15 +166,15 @@ Friend Class frmExportDtsPackages
 
                 'READ PACKAGES FOUND IN MSDB
                 dtsCounter = 0
-                Dim dtpPackageCreateDate As Date
+                Dim packageCreateDate As Date
                 Dim filterDate As Date
                 filterDate = Nothing
                 If Me.chkDateFilter.Checked Then filterDate = Me.DateTimePicker1.Value
                 Do While dr.Read
-                    dtpPackageCreateDate = dr.GetDateTime(dr.GetOrdinal("createdate"))
+                    packageCreateDate = dr.GetDateTime(dr.GetOrdinal("createdate"))
                     ' When the date filter is off, filterDate stays Nothing, which for a Date is
                     ' its minimum value, so every package passes this test.
-                    If dtpPackageCreateDate >= filterDate Then
+                    If packageCreateDate >= filterDate Then
                         dtsCounter = dtsCounter + 1
                         dtsName(dtsCounter) = dr.GetString(dr.GetOrdinal("Name"))
                         ' The array grows by half when its top slot is filled: 100, then 150, then
@@ -267,12 +267,12 @@ Friend Class frmExportDtsPackages
     End Sub
 
     Private Function CreateDir(ByRef path As String) As Boolean
-        On Error GoTo L0
+        On Error GoTo ErrHandler
         Me.Status("Creating Folder " & path)
         MkDir(path)
         Return True
 
-L0:     MsgBox("Error creating folder " & path & vbCrLf & Err.Description)
+ErrHandler:     MsgBox("Error creating folder " & path & vbCrLf & Err.Description)
         Return False
     End Function
 
@@ -334,7 +334,7 @@ L0:     MsgBox("Error creating folder " & path & vbCrLf & Err.Description)
 
         Dim i As Short
         Dim hlItem As Integer
-        Dim msg As String
+        Dim folderPath As String
         Dim uBrowse As modBrowse.BrowseInfo
         With uBrowse
             .hWndOwner = Me.Handle.ToInt32
@@ -349,15 +349,15 @@ L0:     MsgBox("Error creating folder " & path & vbCrLf & Err.Description)
 
             ' The buffer is 260 characters, the Windows MAX_PATH. The result is cut at the first
             ' null below.
-            msg = New String(Chr(0), 260)
-            SHGetPathFromIDList(hlItem, msg)
+            folderPath = New String(Chr(0), 260)
+            SHGetPathFromIDList(hlItem, folderPath)
 
             ' Free the block of memory.
             CoTaskMemFree(hlItem)
 
-            i = InStr(msg, Chr(0))
-            If i Then msg = Microsoft.VisualBasic.Left(msg, i - 1)
-            Me.txtPath.Text = msg
+            i = InStr(folderPath, Chr(0))
+            If i Then folderPath = Microsoft.VisualBasic.Left(folderPath, i - 1)
+            Me.txtPath.Text = folderPath
         End If
     End Sub
 

@@ -20,14 +20,14 @@ Public Class frmImportDtsPackages
 
     Private Sub LoadServers()
         Dim li As ListViewItem
-        Dim z As String()
+        Dim field As String()
         ' mainForm must be assigned before the form loads. Each server item's Tag is expected to
         ' be a String array of at least four elements.
         For i As Integer = 0 To mainForm.lvServers.Items.Count - 1
             li = mainForm.lvServers.Items(i)
-            z = CType(li.Tag, String())
+            field = CType(li.Tag, String())
             ' Only servers whose fourth tag element is empty are offered for import.
-            If z(3) = "" Then
+            If field(3) = "" Then
                 cboServers.Items.Add(li.Text)
                 ' A repeated server name is still added to the list, but only the first item's tag
                 ' is kept, since Hashtable.Add throws on a duplicate key.
@@ -39,14 +39,14 @@ Public Class frmImportDtsPackages
     Private Sub cboServers_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboServers.SelectedIndexChanged
         Try
             If tags.ContainsKey(cboServers.Text) Then
-                Dim z As String() = CType(tags.Item(cboServers.Text), String())
+                Dim field As String() = CType(tags.Item(cboServers.Text), String())
                 ' An empty user id in the tag means Windows sign-in. Otherwise the stored SQL
                 ' Server login fills the fields.
-                If z(1) = "" Then
+                If field(1) = "" Then
                     chkWindows.Checked = True
                 Else
-                    txtUserId.Text = z(1)
-                    txtPassword.Text = z(2)
+                    txtUserId.Text = field(1)
+                    txtPassword.Text = field(2)
                     chkSqlServer.Checked = True
                 End If
             End If
@@ -156,8 +156,7 @@ Public Class frmImportDtsPackages
 
         Dim p2 As DTS.Package2 = New DTS.Package2Class()
         Try
-            Dim result As LoadPackageResult = LoadDtsPackage(p2, fileName, "", "", "")
-            Select Case result
+            Select Case LoadDtsPackage(p2, fileName, "", "", "")
                 ' Packages that need a password or fail to load are skipped with no message.
                 Case LoadPackageResult.Password_Needed, LoadPackageResult.Other
                     Return

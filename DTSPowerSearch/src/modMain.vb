@@ -42,7 +42,7 @@ Module modMain
     Public Function DirExists(ByRef DirName As String) As Boolean
         On Error GoTo ErrHandler
 
-        Return (CInt(GetAttr(DirName)) And CInt(DTS_PACKAGE_ICON)) <> 0
+        Return (CInt(GetAttr(DirName)) And FileAttribute.Directory) <> 0
 
 ErrHandler:
         DirExists = False
@@ -148,9 +148,9 @@ ErrHandler:
             pkg.LoadFromSQLServer _
             (server, "", "", DTS.DTSSQLServerStorageFlags.DTSSQLStgFlag_UseTrustedConnection, packagePassword, packageGuid, packageVersionGuid, packageName, "")
 
-            Dim ownerPassword As String
+            Dim probedName As String
             Try
-                ownerPassword = pkg.Name
+                probedName = pkg.Name
             Catch ex As Exception
                 Return LoadPackageResult.Password_Needed
             End Try
@@ -175,9 +175,9 @@ ErrHandler:
         Try
             pkg.LoadFromStorageFile(fileName, packagePassword, "", "", "", "")
 
-            Dim ownerPassword As String
+            Dim probedName As String
             Try
-                ownerPassword = pkg.Name
+                probedName = pkg.Name
             Catch ex As Exception
                 Return LoadPackageResult.Password_Needed
             End Try
