@@ -144,13 +144,12 @@ Public Class SavedSearchTests
                    Dim text = Unique("Text"), proposed As New List(Of String)
                    Dim main = Session.OpenMain()
                    For Each button In {"OK", "OK", "Cancel"}
-                       Dim a = button
                        Ui.Answer(Sub(f)
                                      proposed.Add(Ui.Find(Of TextBox)(f).First().Text)
-                                     Ui.Click(f, a)
+                                     Ui.Click(f, button)
                                  End Sub)
                        Ui.Answer("Yes")
-                       main.cboSearchText.Text = If(a = "OK", text, " ")
+                       main.cboSearchText.Text = If(button = "OK", text, " ")
                        main.mnuSave.PerformClick()
                        main.mnuNew.PerformClick()
                    Next

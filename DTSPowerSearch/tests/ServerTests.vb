@@ -80,7 +80,7 @@ Public Class ServerTests
 
     Private ImportStatus As String
 
-    ''' <summary>Runs Import DTS Packages from the folder into the first server, keeping the status
+    ''' <summary>Queues the answer to Import DTS Packages: from the folder into the first server, keeping the status
     ''' line it ends with in ImportStatus; further answers (for the dialog's message boxes) are
     ''' queued by the caller after this.</summary>
     Private Sub QueueImport(folder As String, subfolders As Boolean, Optional chooseServer As Boolean = True, Optional pw As String = Nothing)

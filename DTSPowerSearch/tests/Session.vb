@@ -17,7 +17,7 @@ Public Module Session
 
     ''' <summary>A source row as Add File Path or Add .dts File leaves it.</summary>
     Public Function AddSource(main As frmMain, path As String, kind As String) As ListViewItem
-        Dim item = main.lvServers.Items.Add(path, If(kind = "D", 2, 8))
+        Dim item = main.lvServers.Items.Add(path, If(kind = "D", modMain.FILE_ICON, modMain.FILE_PATH_ICON))
         item.SubItems.Add("")
         item.SubItems.Add("")
         item.SubItems.Add("")
