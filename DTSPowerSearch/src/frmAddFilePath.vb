@@ -60,12 +60,11 @@ Friend Class frmAddFilePath
 
         With udtBI
             .hWndOwner = Me.Handle.ToInt32()
-            .lpszTitle = Runtime.InteropServices.Marshal.StringToHGlobalAnsi("C:\").ToInt32()
+            .lpszTitle = "C:\"
             .ulFlags = BIF_RETURNONLYFSDIRS
         End With
 
         lpIDList = SHBrowseForFolder(udtBI)
-        Runtime.InteropServices.Marshal.FreeHGlobal(New IntPtr(udtBI.lpszTitle))
 
         If lpIDList Then
             sBuffer = New String(vbNullChar, MAX_PATH)

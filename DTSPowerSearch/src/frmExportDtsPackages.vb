@@ -338,12 +338,11 @@ ErrHandler:     MsgBox("Error creating folder " & path & vbCrLf & Err.Descriptio
         Dim uBrowse As modBrowse.BrowseInfo
         With uBrowse
             .hWndOwner = Me.Handle.ToInt32
-            .lpszTitle = Runtime.InteropServices.Marshal.StringToHGlobalAnsi("C:\").ToInt32()
+            .lpszTitle = "C:\"
             .ulFlags = &H1
         End With
 
         hlItem = SHBrowseForFolder(uBrowse)
-        Runtime.InteropServices.Marshal.FreeHGlobal(New IntPtr(uBrowse.lpszTitle))
 
         If hlItem Then
 

@@ -82,12 +82,11 @@ Public Class frmImportDtsPackages
 
             With bi
                 .hWndOwner = Me.Handle.ToInt32
-                .lpszTitle = Runtime.InteropServices.Marshal.StringToHGlobalAnsi("C:\").ToInt32()
+                .lpszTitle = "C:\"
                 .ulFlags = 1
             End With
 
             idlist = SHBrowseForFolder(bi)
-            Runtime.InteropServices.Marshal.FreeHGlobal(New IntPtr(bi.lpszTitle))
             ' SHBrowseForFolder returns zero when the dialog is cancelled, and the path typed stays.
             If idlist Then
                 ' Fixed 260-character buffer of nulls for the API to write into. The result is cut

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The shell folder picker behind the Browse buttons of the Add File Path, import and export
-''' dialogs. These are Windows DLLs: where they are missing the Browse buttons fail, and a path
-''' typed into the text box works as usual.
+''' dialogs. The title goes to the shell as an ANSI string that lives for the call. These are
+''' Windows DLLs: where they are missing the Browse buttons fail, and a path typed into the text
+''' box works as usual.
 ''' </summary>
 Module modBrowse
 
@@ -9,7 +10,7 @@ Module modBrowse
         Public hWndOwner As Integer
         Public pIDLRoot As Integer
         Public pszDisplayName As Integer
-        Public lpszTitle As Integer
+        <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> Public lpszTitle As String
         Public ulFlags As Integer
         Public lpfnCallback As Integer
         Public lParam As Integer
